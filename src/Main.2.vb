@@ -18,348 +18,348 @@ Partial Public Class Main
     ''' Enabled from construction with a 120000 ms interval, so it first ticks two minutes after the
     ''' form is built, then every two minutes.
     ''' </summary>
-    Private WithEvents t As System.Windows.Forms.Timer
+    Friend WithEvents t As System.Windows.Forms.Timer
     ''' <summary>
     ''' Also enabled from construction, with a 2000 ms interval (two seconds).
     ''' </summary>
-    Private WithEvents tStart As System.Windows.Forms.Timer
+    Friend WithEvents tStart As System.Windows.Forms.Timer
     ''' <summary>
     ''' Visible as soon as the form is built, carrying the same text as the window title.
     ''' </summary>
-    Private WithEvents ni As NotifyIcon
-    Private WithEvents ts As ToolStrip
+    Friend WithEvents ni As NotifyIcon
+    Friend WithEvents ts As ToolStrip
     ''' <summary>
     ''' Kept invisible and set as the form's MainMenuStrip. Its items bind F5, Ctrl+N, F3, F8 and
     ''' F7.
     ''' </summary>
-    Private WithEvents msShortcuts As MenuStrip
+    Friend WithEvents msShortcuts As MenuStrip
 #End Region
 
 #Region "Top menu"
-    Private WithEvents tsbNew As ToolStripButton
-    Private WithEvents tsddbSave As ToolStripDropDownButton
+    Friend WithEvents tsbNew As ToolStripButton
+    Friend WithEvents tsddbSave As ToolStripDropDownButton
     ''' <summary>
     ''' Bound to Ctrl+Alt+S. Ctrl+Shift+S already belongs to tsmiSche.
     ''' </summary>
-    Private WithEvents tsmiSave As ToolStripMenuItem
-    Private WithEvents tsmiSaveAs As ToolStripMenuItem
-    Private WithEvents tsbSend As ToolStripButton
-    Private WithEvents tsddbInsert As ToolStripDropDownButton
-    Private WithEvents tsmiSign As ToolStripMenuItem
-    Private WithEvents tsmiMacro As ToolStripMenuItem
-    Private WithEvents tsmiRec As ToolStripMenuItem
-    Private WithEvents tsmiSend As ToolStripMenuItem
-    Private WithEvents tsmiMy As ToolStripMenuItem
-    Private WithEvents tsmiOth As ToolStripMenuItem
-    Private WithEvents tsmiText As ToolStripMenuItem
-    Private WithEvents tsddbEdit As ToolStripDropDownButton
-    Private WithEvents tsmiAll As ToolStripMenuItem
+    Friend WithEvents tsmiSave As ToolStripMenuItem
+    Friend WithEvents tsmiSaveAs As ToolStripMenuItem
+    Friend WithEvents tsbSend As ToolStripButton
+    Friend WithEvents tsddbInsert As ToolStripDropDownButton
+    Friend WithEvents tsmiSign As ToolStripMenuItem
+    Friend WithEvents tsmiMacro As ToolStripMenuItem
+    Friend WithEvents tsmiRec As ToolStripMenuItem
+    Friend WithEvents tsmiSend As ToolStripMenuItem
+    Friend WithEvents tsmiMy As ToolStripMenuItem
+    Friend WithEvents tsmiOth As ToolStripMenuItem
+    Friend WithEvents tsmiText As ToolStripMenuItem
+    Friend WithEvents tsddbEdit As ToolStripDropDownButton
+    Friend WithEvents tsmiAll As ToolStripMenuItem
     ''' <summary>
     ''' Cut, Copy, Paste, Delete and Undo only set ShortcutKeyDisplayString, so no key is bound on
     ''' these items. Select all (Ctrl+A) and Redo (Ctrl+Y) do bind keys.
     ''' </summary>
-    Private WithEvents tsmiCut As ToolStripMenuItem
-    Private WithEvents tsmiCopy As ToolStripMenuItem
-    Private WithEvents tsmiPaste As ToolStripMenuItem
-    Private WithEvents tsmiDel As ToolStripMenuItem
-    Private WithEvents tsmiUndo As ToolStripMenuItem
-    Private WithEvents tsmiRedo As ToolStripMenuItem
-    Private WithEvents tsbFind As ToolStripButton
+    Friend WithEvents tsmiCut As ToolStripMenuItem
+    Friend WithEvents tsmiCopy As ToolStripMenuItem
+    Friend WithEvents tsmiPaste As ToolStripMenuItem
+    Friend WithEvents tsmiDel As ToolStripMenuItem
+    Friend WithEvents tsmiUndo As ToolStripMenuItem
+    Friend WithEvents tsmiRedo As ToolStripMenuItem
+    Friend WithEvents tsbFind As ToolStripButton
     ''' <summary>
     ''' Every toggle item starts checked and is bound to Ctrl+Shift plus a letter, which must stay
     ''' unique across the form.
     ''' </summary>
-    Private WithEvents tsddbToggle As ToolStripDropDownButton
-    Private WithEvents tsmiTemps As ToolStripMenuItem
-    Private WithEvents tsmiSche As ToolStripMenuItem
-    Private WithEvents tsmiHeader As ToolStripMenuItem
-    Private WithEvents tsmiContent As ToolStripMenuItem
-    Private WithEvents tsmiLeft As ToolStripMenuItem
-    Private WithEvents tsmiRight As ToolStripMenuItem
-    Private WithEvents tsbMacros As ToolStripButton
-    Private WithEvents tsddbLogs As ToolStripDropDownButton
+    Friend WithEvents tsddbToggle As ToolStripDropDownButton
+    Friend WithEvents tsmiTemps As ToolStripMenuItem
+    Friend WithEvents tsmiSche As ToolStripMenuItem
+    Friend WithEvents tsmiHeader As ToolStripMenuItem
+    Friend WithEvents tsmiContent As ToolStripMenuItem
+    Friend WithEvents tsmiLeft As ToolStripMenuItem
+    Friend WithEvents tsmiRight As ToolStripMenuItem
+    Friend WithEvents tsbMacros As ToolStripButton
+    Friend WithEvents tsddbLogs As ToolStripDropDownButton
     ''' <summary>
     ''' F8 is display text only here; the key itself is bound on tsmiLogS.
     ''' </summary>
-    Private WithEvents tsmiLogViewer As ToolStripMenuItem
-    Private WithEvents tsmiServiceLog As ToolStripMenuItem
-    Private WithEvents tsbPrompts As ToolStripButton
-    Private WithEvents tsbBR As ToolStripButton
-    Private WithEvents tsbOpt As ToolStripButton
-    Private WithEvents tsddbTools As ToolStripDropDownButton
-    Private WithEvents tsmiSAB As ToolStripMenuItem
-    Private WithEvents tsddbLicense As ToolStripDropDownButton
-    Private WithEvents tsmiLView As ToolStripMenuItem
-    Private WithEvents tsmiLBuy As ToolStripMenuItem
-    Private WithEvents tsmiLRetrieve As ToolStripMenuItem
-    Private WithEvents tsbSteps As ToolStripButton
-    Private WithEvents tsddbHelp As ToolStripDropDownButton
-    Private WithEvents tsmiHelp As ToolStripMenuItem
-    Private WithEvents tsmiVT As ToolStripMenuItem
-    Private WithEvents tsmiSteps As ToolStripMenuItem
-    Private WithEvents tsmiSupport As ToolStripMenuItem
-    Private WithEvents tsmiRSupport As ToolStripMenuItem
-    Private WithEvents tsmiODL As ToolStripMenuItem
-    Private WithEvents tsmiHome As ToolStripMenuItem
-    Private WithEvents tsmiSHome As ToolStripMenuItem
-    Private WithEvents tsmiCHome As ToolStripMenuItem
-    Private WithEvents tsmiFAQ As ToolStripMenuItem
-    Private WithEvents tsmiBlog As ToolStripMenuItem
-    Private WithEvents tsmiSub As ToolStripMenuItem
-    Private WithEvents tsmiTrans As ToolStripMenuItem
-    Private WithEvents tsmiRecommend As ToolStripMenuItem
-    Private WithEvents tsmiCheckVer As ToolStripMenuItem
-    Private WithEvents tsmiHFB As ToolStripMenuItem
-    Private WithEvents tsmiHTwitter As ToolStripMenuItem
-    Private WithEvents tsmiHGP As ToolStripMenuItem
-    Private WithEvents tsmiAbout As ToolStripMenuItem
-    Private WithEvents tsddbLang As ToolStripDropDownButton
+    Friend WithEvents tsmiLogViewer As ToolStripMenuItem
+    Friend WithEvents tsmiServiceLog As ToolStripMenuItem
+    Friend WithEvents tsbPrompts As ToolStripButton
+    Friend WithEvents tsbBR As ToolStripButton
+    Friend WithEvents tsbOpt As ToolStripButton
+    Friend WithEvents tsddbTools As ToolStripDropDownButton
+    Friend WithEvents tsmiSAB As ToolStripMenuItem
+    Friend WithEvents tsddbLicense As ToolStripDropDownButton
+    Friend WithEvents tsmiLView As ToolStripMenuItem
+    Friend WithEvents tsmiLBuy As ToolStripMenuItem
+    Friend WithEvents tsmiLRetrieve As ToolStripMenuItem
+    Friend WithEvents tsbSteps As ToolStripButton
+    Friend WithEvents tsddbHelp As ToolStripDropDownButton
+    Friend WithEvents tsmiHelp As ToolStripMenuItem
+    Friend WithEvents tsmiVT As ToolStripMenuItem
+    Friend WithEvents tsmiSteps As ToolStripMenuItem
+    Friend WithEvents tsmiSupport As ToolStripMenuItem
+    Friend WithEvents tsmiRSupport As ToolStripMenuItem
+    Friend WithEvents tsmiODL As ToolStripMenuItem
+    Friend WithEvents tsmiHome As ToolStripMenuItem
+    Friend WithEvents tsmiSHome As ToolStripMenuItem
+    Friend WithEvents tsmiCHome As ToolStripMenuItem
+    Friend WithEvents tsmiFAQ As ToolStripMenuItem
+    Friend WithEvents tsmiBlog As ToolStripMenuItem
+    Friend WithEvents tsmiSub As ToolStripMenuItem
+    Friend WithEvents tsmiTrans As ToolStripMenuItem
+    Friend WithEvents tsmiRecommend As ToolStripMenuItem
+    Friend WithEvents tsmiCheckVer As ToolStripMenuItem
+    Friend WithEvents tsmiHFB As ToolStripMenuItem
+    Friend WithEvents tsmiHTwitter As ToolStripMenuItem
+    Friend WithEvents tsmiHGP As ToolStripMenuItem
+    Friend WithEvents tsmiAbout As ToolStripMenuItem
+    Friend WithEvents tsddbLang As ToolStripDropDownButton
 #End Region
 
 #Region "Main containers..."
-    Private WithEvents tsc As ToolStripContainer
+    Friend WithEvents tsc As ToolStripContainer
     ''' <summary>
     ''' scMain, scLeft and scRight set both panel minimum sizes to 0, so either side can be dragged
     ''' fully closed. scLB keeps the default minimums.
     ''' </summary>
-    Private WithEvents scMain As SplitContainer
+    Friend WithEvents scMain As SplitContainer
 #End Region
 
 #Region "Left panel"
     'Template catalogue
-    Private WithEvents scLeft As SplitContainer
-    Private WithEvents pTemps As Panel
-    Private WithEvents lTL As Label
-    Private WithEvents bRename As Button
-    Private WithEvents bAdd As Button
-    Private WithEvents bRemove As Button
+    Friend WithEvents scLeft As SplitContainer
+    Friend WithEvents pTemps As Panel
+    Friend WithEvents lTL As Label
+    Friend WithEvents bRename As Button
+    Friend WithEvents bAdd As Button
+    Friend WithEvents bRemove As Button
     ''' <summary>
     ''' All three lists sort ascending and keep the selection visible when focus leaves.
     ''' </summary>
-    Private WithEvents tlvTemps As TListView
+    Friend WithEvents tlvTemps As TListView
 
     'Schedule and queque
-    Private WithEvents scLB As SplitContainer
-    Private WithEvents pSche As Panel
-    Private WithEvents lSche As Label
-    Private WithEvents bDelS As Button
-    Private WithEvents bAddS As Button
-    Private WithEvents bClsS As Button
-    Private WithEvents tlvSche As TListView
+    Friend WithEvents scLB As SplitContainer
+    Friend WithEvents pSche As Panel
+    Friend WithEvents lSche As Label
+    Friend WithEvents bDelS As Button
+    Friend WithEvents bAddS As Button
+    Friend WithEvents bClsS As Button
+    Friend WithEvents tlvSche As TListView
 
-    Private WithEvents pQueue As Panel
-    Private WithEvents lQueue As Label
-    Private WithEvents bDelQ As Button
-    Private WithEvents bClsQ As Button
-    Private WithEvents tlvQueue As TListView
+    Friend WithEvents pQueue As Panel
+    Friend WithEvents lQueue As Label
+    Friend WithEvents bDelQ As Button
+    Friend WithEvents bClsQ As Button
+    Friend WithEvents tlvQueue As TListView
 #End Region
 
 #Region "Right Panel"
-    Private WithEvents scRight As SplitContainer
+    Friend WithEvents scRight As SplitContainer
 #Region "Header"
-    Private WithEvents pHeader As Panel
-    Private WithEvents bHelpTime As Button
-    Private WithEvents cbOBO As CheckBox
-    Private WithEvents rbCustom As RadioButton
-    Private WithEvents rbActual As RadioButton
+    Friend WithEvents pHeader As Panel
+    Friend WithEvents bHelpTime As Button
+    Friend WithEvents cbOBO As CheckBox
+    Friend WithEvents rbCustom As RadioButton
+    Friend WithEvents rbActual As RadioButton
     ''' <summary>
     ''' Both pickers start disabled while rbActual is the checked default.
     ''' </summary>
-    Private WithEvents dtpT As DateTimePicker
-    Private WithEvents dtpD As DateTimePicker
-    Private WithEvents bHelpBCC As Button
-    Private WithEvents pBCCType As Panel
-    Private WithEvents rbRecsBCC As RadioButton
-    Private WithEvents rbFileBCC As RadioButton
+    Friend WithEvents dtpT As DateTimePicker
+    Friend WithEvents dtpD As DateTimePicker
+    Friend WithEvents bHelpBCC As Button
+    Friend WithEvents pBCCType As Panel
+    Friend WithEvents rbRecsBCC As RadioButton
+    Friend WithEvents rbFileBCC As RadioButton
     ''' <summary>
     ''' The To, CC and BCC text boxes start hidden because the "recipients file" option is checked
     ''' by default, and the file labels are shown in their place.
     ''' </summary>
-    Private WithEvents tbBCC As TextBox
-    Private WithEvents lRecFileBCC As Label
-    Private WithEvents lBCC As Label
+    Friend WithEvents tbBCC As TextBox
+    Friend WithEvents lRecFileBCC As Label
+    Friend WithEvents lBCC As Label
 
-    Private WithEvents bHelpCC As Button
-    Private WithEvents pCCType As Panel
-    Private WithEvents rbRecsCC As RadioButton
-    Private WithEvents rbFileCC As RadioButton
-    Private WithEvents tbCC As TextBox
-    Private WithEvents lRecFileCC As Label
+    Friend WithEvents bHelpCC As Button
+    Friend WithEvents pCCType As Panel
+    Friend WithEvents rbRecsCC As RadioButton
+    Friend WithEvents rbFileCC As RadioButton
+    Friend WithEvents tbCC As TextBox
+    Friend WithEvents lRecFileCC As Label
 
-    Private WithEvents bHelpTo As Button
-    Private WithEvents lCC As Label
-    Private WithEvents lAcc As Label
-    Private WithEvents pAtts As Panel
-    Private WithEvents bRun As Button
-    Private WithEvents bCls As Button
-    Private WithEvents bFiles As Button
-    Private WithEvents bFolders As Button
-    Private WithEvents bDel As Button
-    Private WithEvents lTo As Label
-    Private WithEvents tlvAtts As TListView
-    Private WithEvents tbSubject As TextBox
-    Private WithEvents lAtts As Label
-    Private WithEvents pToType As Panel
-    Private WithEvents rbRecs As RadioButton
-    Private WithEvents rbFile As RadioButton
+    Friend WithEvents bHelpTo As Button
+    Friend WithEvents lCC As Label
+    Friend WithEvents lAcc As Label
+    Friend WithEvents pAtts As Panel
+    Friend WithEvents bRun As Button
+    Friend WithEvents bCls As Button
+    Friend WithEvents bFiles As Button
+    Friend WithEvents bFolders As Button
+    Friend WithEvents bDel As Button
+    Friend WithEvents lTo As Label
+    Friend WithEvents tlvAtts As TListView
+    Friend WithEvents tbSubject As TextBox
+    Friend WithEvents lAtts As Label
+    Friend WithEvents pToType As Panel
+    Friend WithEvents rbRecs As RadioButton
+    Friend WithEvents rbFile As RadioButton
     ''' <summary>
     ''' Hidden, sorted, and placed below the visible header area.
     ''' </summary>
-    Private WithEvents lbFilter As ListBox
+    Friend WithEvents lbFilter As ListBox
 
-    Private WithEvents lSubject As Label
-    Private WithEvents pPriority As Panel
-    Private WithEvents rbHigh As RadioButton
-    Private WithEvents rbNormal As RadioButton
-    Private WithEvents rbLow As RadioButton
-    Private WithEvents bViewAccs As Button
-    Private WithEvents pEmailType As Panel
-    Private WithEvents rbRich As RadioButton
-    Private WithEvents rbPlain As RadioButton
-    Private WithEvents cbAcc As ComboBox
-    Private WithEvents tbTo As TextBox
-    Private WithEvents lDT As Label
-    Private WithEvents lPriority As Label
-    Private WithEvents cbRRR As CheckBox
-    Private WithEvents lType As Label
-    Private WithEvents lRecFileTo As Label
+    Friend WithEvents lSubject As Label
+    Friend WithEvents pPriority As Panel
+    Friend WithEvents rbHigh As RadioButton
+    Friend WithEvents rbNormal As RadioButton
+    Friend WithEvents rbLow As RadioButton
+    Friend WithEvents bViewAccs As Button
+    Friend WithEvents pEmailType As Panel
+    Friend WithEvents rbRich As RadioButton
+    Friend WithEvents rbPlain As RadioButton
+    Friend WithEvents cbAcc As ComboBox
+    Friend WithEvents tbTo As TextBox
+    Friend WithEvents lDT As Label
+    Friend WithEvents lPriority As Label
+    Friend WithEvents cbRRR As CheckBox
+    Friend WithEvents lType As Label
+    Friend WithEvents lRecFileTo As Label
 
     ''' <summary>
     ''' Each file-button panel shares its location with the matching input-button panel (for example
     ''' 243,140 for CC). The input panels start hidden, so only one of each pair should be visible
     ''' at a time.
     ''' </summary>
-    Private WithEvents pUseFileButtonsCC As Panel
-    Private WithEvents bClsFileCC As Button
-    Private WithEvents bViewRecFileCC As Button
-    Private WithEvents bSelRecFileCC As Button
+    Friend WithEvents pUseFileButtonsCC As Panel
+    Friend WithEvents bClsFileCC As Button
+    Friend WithEvents bViewRecFileCC As Button
+    Friend WithEvents bSelRecFileCC As Button
 
-    Private WithEvents pUseFileButtonsBCC As Panel
-    Private WithEvents bClsFileBCC As Button
-    Private WithEvents bViewRecFileBCC As Button
-    Private WithEvents bSelRecFileBCC As Button
+    Friend WithEvents pUseFileButtonsBCC As Panel
+    Friend WithEvents bClsFileBCC As Button
+    Friend WithEvents bViewRecFileBCC As Button
+    Friend WithEvents bSelRecFileBCC As Button
 
-    Private WithEvents pUseFileButtons As Panel
-    Private WithEvents bClsFileTo As Button
-    Private WithEvents bViewRecFile As Button
-    Private WithEvents bSelRecFileTo As Button
+    Friend WithEvents pUseFileButtons As Panel
+    Friend WithEvents bClsFileTo As Button
+    Friend WithEvents bViewRecFile As Button
+    Friend WithEvents bSelRecFileTo As Button
 
-    Private WithEvents pInputRecButtonsCC As Panel
-    Private WithEvents bSaveRecCC As Button
-    Private WithEvents bSelRecCC As Button
-    Private WithEvents bClsRecCC As Button
+    Friend WithEvents pInputRecButtonsCC As Panel
+    Friend WithEvents bSaveRecCC As Button
+    Friend WithEvents bSelRecCC As Button
+    Friend WithEvents bClsRecCC As Button
 
-    Private WithEvents pInputRecButtons As Panel
-    Private WithEvents bSaveRec As Button
-    Private WithEvents bSelRec As Button
-    Private WithEvents bClsRec As Button
+    Friend WithEvents pInputRecButtons As Panel
+    Friend WithEvents bSaveRec As Button
+    Friend WithEvents bSelRec As Button
+    Friend WithEvents bClsRec As Button
 
-    Private WithEvents pInputRecButtonsBCC As Panel
-    Private WithEvents bSaveRecBCC As Button
-    Private WithEvents bSelRecBCC As Button
-    Private WithEvents bClsRecBCC As Button
+    Friend WithEvents pInputRecButtonsBCC As Panel
+    Friend WithEvents bSaveRecBCC As Button
+    Friend WithEvents bSelRecBCC As Button
+    Friend WithEvents bClsRecBCC As Button
 #End Region
 
 #Region "Body..."
-    Private WithEvents pBody As Panel
-    Private WithEvents tcR As TabControl
-    Private WithEvents tpDesign As TabPage
+    Friend WithEvents pBody As Panel
+    Friend WithEvents tcR As TabControl
+    Friend WithEvents tpDesign As TabPage
     ''' <summary>
     ''' Hidden palette. Each name label's Tag holds its colour name, for example "White". The swatch
     ''' labels ending in C and lMore have no Tag.
     ''' </summary>
-    Private WithEvents pColor As Panel
-    Private WithEvents lMore As Label
-    Private WithEvents lWh As Label
-    Private WithEvents lAq As Label
-    Private WithEvents lFu As Label
-    Private WithEvents lBlu As Label
-    Private WithEvents lYe As Label
-    Private WithEvents lLi As Label
-    Private WithEvents lRe As Label
-    Private WithEvents lSi As Label
-    Private WithEvents lGra As Label
-    Private WithEvents lTe As Label
-    Private WithEvents lPu As Label
-    Private WithEvents lNa As Label
-    Private WithEvents lOl As Label
-    Private WithEvents lGr As Label
-    Private WithEvents lMa As Label
-    Private WithEvents lBl As Label
+    Friend WithEvents pColor As Panel
+    Friend WithEvents lMore As Label
+    Friend WithEvents lWh As Label
+    Friend WithEvents lAq As Label
+    Friend WithEvents lFu As Label
+    Friend WithEvents lBlu As Label
+    Friend WithEvents lYe As Label
+    Friend WithEvents lLi As Label
+    Friend WithEvents lRe As Label
+    Friend WithEvents lSi As Label
+    Friend WithEvents lGra As Label
+    Friend WithEvents lTe As Label
+    Friend WithEvents lPu As Label
+    Friend WithEvents lNa As Label
+    Friend WithEvents lOl As Label
+    Friend WithEvents lGr As Label
+    Friend WithEvents lMa As Label
+    Friend WithEvents lBl As Label
 
-    Private WithEvents lWhC As Label
-    Private WithEvents lAqC As Label
-    Private WithEvents lFuC As Label
-    Private WithEvents lBluC As Label
-    Private WithEvents lYeC As Label
-    Private WithEvents lLiC As Label
-    Private WithEvents lReC As Label
-    Private WithEvents lSiC As Label
-    Private WithEvents lGraC As Label
-    Private WithEvents lTeC As Label
-    Private WithEvents lPuC As Label
-    Private WithEvents lNaC As Label
-    Private WithEvents lOlC As Label
-    Private WithEvents lGrC As Label
-    Private WithEvents lMaC As Label
-    Private WithEvents lBlC As Label
-    Private WithEvents wbDesign As WebBrowser
+    Friend WithEvents lWhC As Label
+    Friend WithEvents lAqC As Label
+    Friend WithEvents lFuC As Label
+    Friend WithEvents lBluC As Label
+    Friend WithEvents lYeC As Label
+    Friend WithEvents lLiC As Label
+    Friend WithEvents lReC As Label
+    Friend WithEvents lSiC As Label
+    Friend WithEvents lGraC As Label
+    Friend WithEvents lTeC As Label
+    Friend WithEvents lPuC As Label
+    Friend WithEvents lNaC As Label
+    Friend WithEvents lOlC As Label
+    Friend WithEvents lGrC As Label
+    Friend WithEvents lMaC As Label
+    Friend WithEvents lBlC As Label
+    Friend WithEvents wbDesign As WebBrowser
 
-    Private WithEvents pHTMLToolbar As Panel
-    Private WithEvents bBackground As Button
-    Private WithEvents bLine As Button
-    Private WithEvents bImg As Button
-    Private WithEvents bLink As Button
-    Private WithEvents bRLink As Button
-    Private WithEvents bRight As Button
-    Private WithEvents bLeft As Button
-    Private WithEvents bCenter As Button
-    Private WithEvents bInc As Button
-    Private WithEvents bSymbol As Button
-    Private WithEvents bNum As button
-    Private WithEvents bDec As Button
-    Private WithEvents bBack As Button
-    Private WithEvents bUnderline As Button
-    Private WithEvents bFore As Button
-    Private WithEvents bItalic As Button
+    Friend WithEvents pHTMLToolbar As Panel
+    Friend WithEvents bBackground As Button
+    Friend WithEvents bLine As Button
+    Friend WithEvents bImg As Button
+    Friend WithEvents bLink As Button
+    Friend WithEvents bRLink As Button
+    Friend WithEvents bRight As Button
+    Friend WithEvents bLeft As Button
+    Friend WithEvents bCenter As Button
+    Friend WithEvents bInc As Button
+    Friend WithEvents bSymbol As Button
+    Friend WithEvents bNum As button
+    Friend WithEvents bDec As Button
+    Friend WithEvents bBack As Button
+    Friend WithEvents bUnderline As Button
+    Friend WithEvents bFore As Button
+    Friend WithEvents bItalic As Button
     ''' <summary>
     ''' A fixed drop-down list of 8, 10, 12, 14, 18, 24 and 36, with no free entry.
     ''' </summary>
-    Private WithEvents cbFontSize As ComboBox
-    Private WithEvents cbFontName As ComboBox
-    Private WithEvents bBold As Button
+    Friend WithEvents cbFontSize As ComboBox
+    Friend WithEvents cbFontName As ComboBox
+    Friend WithEvents bBold As Button
 
-    Private WithEvents tpSource As TabPage
-    Private WithEvents tbSource As TextBox
-    Private WithEvents tpPreview As TabPage
-    Private WithEvents wbPreview As WebBrowser
+    Friend WithEvents tpSource As TabPage
+    Friend WithEvents tbSource As TextBox
+    Friend WithEvents tpPreview As TabPage
+    Friend WithEvents wbPreview As WebBrowser
 
     ''' <summary>
     ''' Both this box and tcR dock Fill inside pBody and overlap, so visibility and z-order decide
     ''' which one shows.
     ''' </summary>
-    Private WithEvents tbBody As TextBox
+    Friend WithEvents tbBody As TextBox
 #End Region
 #End Region
 
     ''' <summary>
     ''' Hidden until shown, with the text "Testing, please wait...".
     ''' </summary>
-    Private WithEvents lProgress As Label
-    Private WithEvents cms As ContextMenuStrip
-    Private WithEvents tsmiPic As ToolStripMenuItem
-    Private WithEvents tsmiCol As ToolStripMenuItem
-    Private WithEvents tsmiSound As ToolStripMenuItem
-    Private WithEvents tsmiRPic As ToolStripMenuItem
-    Private WithEvents tsmiRCol As ToolStripMenuItem
-    Private WithEvents tsmiRSound As ToolStripMenuItem
+    Friend WithEvents lProgress As Label
+    Friend WithEvents cms As ContextMenuStrip
+    Friend WithEvents tsmiPic As ToolStripMenuItem
+    Friend WithEvents tsmiCol As ToolStripMenuItem
+    Friend WithEvents tsmiSound As ToolStripMenuItem
+    Friend WithEvents tsmiRPic As ToolStripMenuItem
+    Friend WithEvents tsmiRCol As ToolStripMenuItem
+    Friend WithEvents tsmiRSound As ToolStripMenuItem
 
-    Private WithEvents tsmiShortcuts As ToolStripMenuItem
-    Private WithEvents tsmiSendS As ToolStripMenuItem
-    Private WithEvents tsmiNewS As ToolStripMenuItem
-    Private WithEvents tsmiFindS As ToolStripMenuItem
-    Private WithEvents tsmiLogS As ToolStripMenuItem
-    Private WithEvents tsmiOptS As ToolStripMenuItem
+    Friend WithEvents tsmiShortcuts As ToolStripMenuItem
+    Friend WithEvents tsmiSendS As ToolStripMenuItem
+    Friend WithEvents tsmiNewS As ToolStripMenuItem
+    Friend WithEvents tsmiFindS As ToolStripMenuItem
+    Friend WithEvents tsmiLogS As ToolStripMenuItem
+    Friend WithEvents tsmiOptS As ToolStripMenuItem
 
 #End Region
 

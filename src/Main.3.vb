@@ -19,7 +19,7 @@ Partial Public Class Main
 
 #Region " Starting Operations "
 
-    Private Sub Me_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Me_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Errors are swallowed only when the start path does not end in "Debug", so running from a
         ' Debug folder lets exceptions surface.
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
@@ -30,7 +30,7 @@ Partial Public Class Main
         t_Tick(Me, New System.EventArgs())
     End Sub
 
-    Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
         LoadLangText()
         ilTabs.Images.Clear()

@@ -5,8 +5,8 @@ Imports System.IO
 Imports System.Net.Mail
 Imports System.Text
 Imports BRIROVO.Language
-Imports BRIROVO.UIControl
-Imports BRIROVO.Utility
+Imports TSSFL.UIControl
+Imports TSSFL.Utility
 
 #End Region
 

@@ -1,7 +1,10 @@
 Namespace My
   Partial Friend Class MyApplication
     Private Sub Me_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+      startPath = IO.Path.GetDirectoryName(GetType(Declarer).Assembly.Location)
       If NOT startPath Like "*Debug" Then On Error Resume Next
+      xdL.Load(startPath & "\langs\" & My.Settings.lang & ".xml")
+      xeL = xdL("LANG_TEXT")
 
       Dim fldr As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
 

@@ -1,0 +1,3 @@
+Public Class OBOProgress
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class ViewUpgradeLicense
+    Inherits System.Windows.Forms.Form
+End Class

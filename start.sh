@@ -1,0 +1,16 @@
+#!/bin/bash
+# Builds the program and starts it under Mono as a user would (see README).
+set -e
+cd "$(dirname "$0")"
+dotnet build src/App.vbproj -v q -nologo
+# Install step: the seed data file where start-up looks for it, when there is none yet.
+data="${XDG_CONFIG_HOME:-$HOME/.config}/ZALVINIA/AMSSE"
+[ -f "$data/amsse.xml" ] || { mkdir -p "$data"; cp src/data/amsse.xml "$data/"; }
+stubs/serve
+# A local SMTP server on port 2525 that prints each message it receives.
+if ! (echo > /dev/tcp/127.0.0.1/2525) 2>/dev/null; then
+  nohup /usr/bin/python3 -u -m aiosmtpd -n -l 127.0.0.1:2525 > /tmp/amsse-smtp.log 2>&1 &
+fi
+export PATH="$PWD/stubs/bin:$PATH" MONO_IOMAP=all
+if [ -n "$DISPLAY" ]; then exec mono src/bin/Debug/net48/App.exe; fi
+exec xvfb-run -a -s "-screen 0 1280x1024x24" mono src/bin/Debug/net48/App.exe
