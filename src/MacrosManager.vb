@@ -26,12 +26,6 @@ Public Class MacrosManager
                     Exit Sub
                 End If
                 Dim item As ListViewItem = tlv.SelectedItems(0)
-                ' Recipient and sending-time presets are filled in when a message is sent, and the
-                ' editor's two categories could not keep theirs.
-                If item.SubItems(2).Text = Nosa("rec_info") OrElse item.SubItems(2).Text = Nosa("send_dt") Then
-                    MsgBox(Nosa("mac_no_edit"), MsgBoxStyle.Information)
-                    Exit Sub
-                End If
                 ' SaveMacro edits SelectedItems(0), so that item alone stays selected.
                 tlv.SelectedItems.Clear()
                 item.Selected = True
