@@ -82,15 +82,21 @@ Public Module UI
         Return fallback
     End Function
 
+    ' A dialog is answered once each time it is shown (default instances are shown again).
+    Private Sub Handled(ByVal f As Form)
+        _handled.Add(f)
+        AddHandler f.VisibleChanged, Sub() If Not f.Visible Then _handled.Remove(f)
+    End Sub
+
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse _handled.Contains(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
-                _handled.Add(f)
+                Handled(f)
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = CType(NextAnswer(Of MsgBoxResult)(MsgBoxResult.Cancel), DialogResult)
             ElseIf f.GetType() Is GetType(Form) AndAlso f.Controls.OfType(Of TextBox).Any() Then
-                _handled.Add(f)
+                Handled(f)
                 Dim text As String = NextAnswer(Of String)(Nothing)
                 If text Is Nothing Then
                     f.DialogResult = DialogResult.Cancel
@@ -101,10 +107,11 @@ Public Module UI
             Else
                 Dim i As Integer = _dialogs.FindIndex(Function(d) d.Key Is f.GetType())
                 If i < 0 OrElse Not f.Modal Then Continue For
-                _handled.Add(f)
+                Handled(f)
                 Dim handler As Action(Of Form) = _dialogs(i).Value
                 _dialogs.RemoveAt(i)
-                handler(f)
+                ' The steps run after this tick, so dialogs they open are answered too.
+                f.BeginInvoke(New Action(Sub() handler(f)))
             End If
         Next
     End Sub

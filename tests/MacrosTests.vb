@@ -6,17 +6,9 @@ Public Class MacrosTests
         m.tlv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = name).Selected = True
     End Sub
 
-    ' The harness answers dialogs from a timer tick, and a nested dialog is answered only once that
-    ' tick has returned: the user's steps in a dialog run from its message queue. It answers a form
-    ' once, so each opening gets a fresh default instance.
-    Private Shared Sub OnDialogLater(Of T As Form)(ByVal steps As Action(Of T))
-        If GetType(T) Is GetType(MacroEditor) Then My.Forms.MacroEditor = Nothing Else My.Forms.MacrosManager = Nothing
-        UI.OnDialog(Of T)(Sub(f) f.BeginInvoke(New Action(Sub() steps(f))))
-    End Sub
-
     ' What the user does in the next MacroEditor: a preset's name cannot be typed over.
     Private Shared Sub OnEditor(ByVal name As String, ByVal text As String, Optional ByVal cate As Integer = 0)
-        OnDialogLater(Of MacroEditor)(Sub(ed)
+        UI.OnDialog(Of MacroEditor)(Sub(ed)
                                           If ed.tbName.Enabled Then ed.tbName.Text = name
                                           ed.tbText.Text = text
                                           ed.cbCate.SelectedIndex = cate
@@ -34,7 +26,7 @@ Public Class MacrosTests
                       End Sub)
         Dim before, after As Integer
         UI.Run(Sub()
-                   OnDialogLater(Of MacrosManager)(
+                   UI.OnDialog(Of MacrosManager)(
                        Sub(m)
                            OnEditor("Town", "Paris")
                            m.bAdd.PerformClick()
@@ -73,9 +65,9 @@ Public Class MacrosTests
         Program.Start()
         Dim count As Integer
         UI.Run(Sub()
-                   OnDialogLater(Of MacrosManager)(
+                   UI.OnDialog(Of MacrosManager)(
                        Sub(m)
-                           OnDialogLater(Of MacroEditor)(Sub(ed)
+                           UI.OnDialog(Of MacroEditor)(Sub(ed)
                                                            ed.tbText.Text = "x" : ed.bOK.PerformClick()
                                                            ed.tbName.Text = Nosa("_my_first_") : ed.bOK.PerformClick()
                                                            ed.bCancel.PerformClick()
