@@ -110,8 +110,8 @@ Partial Public Class Main
         Do
             If FileIO.FileSystem.FileExists(queueFile) Then
                 ' The list is cleared only when the file exists. If the file disappears, the last
-                ' shown entries stay.
-                tlvQueue.Items.Clear()
+                ' shown entries stay. The list is changed on the UI thread, which owns it.
+                Invoke(New MethodInvoker(AddressOf tlvQueue.Items.Clear))
                 Dim r As New IO.StreamReader(queueFile, Encoding.UTF8)
                 lines = r.ReadToEnd
                 r.Close()
@@ -133,9 +133,8 @@ Partial Public Class Main
                     If line.Split("|"c)(3) = "N" Then Continue For
                     dt = CDate(line.Split("|"c)(2))
                     ' Only the time is displayed. The full date and time is kept in the item's
-                    ' Tag.
-                    tlvQueue.Items.Add(line.Split("|"c)(1)).SubItems.Add(Format(dt, "HH:mm:ss"))
-                    tlvQueue.Items(tlvQueue.Items.Count - 1).Tag = dt
+                    ' Tag, set before the sorted list places the item.
+                    Invoke(New Action(Of ListViewItem)(AddressOf tlvQueue.Items.Add), New ListViewItem({line.Split("|"c)(1), Format(dt, "HH:mm:ss")}) With {.Tag = dt})
                 Next
             End If
 l:
