@@ -67,7 +67,7 @@ Partial Public Class Main
 
     Private Sub rbFile_CheckedChanged( _
     ByVal sender As System.Object, _
-    ByVal e As System.EventArgs) Handles rbFileCC.CheckedChanged, rbFileBCC.CheckedChanged, rbActual.CheckedChanged
+    ByVal e As System.EventArgs) Handles rbFile.CheckedChanged, rbFileCC.CheckedChanged, rbFileBCC.CheckedChanged, rbActual.CheckedChanged
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
         ' Checked changes raised before the form is shown are ignored, so the startup state of the
         ' panels is left as laid out.
@@ -109,7 +109,7 @@ Partial Public Class Main
         Next
     End Sub
 
-    Private Sub rbPlain_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rbPlain_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbPlain.CheckedChanged
         On Error Resume Next
         ' Setting rbRich.Checked below raises this handler again. The flag skips exactly that one
         ' pass and then clears itself.
@@ -242,7 +242,7 @@ Partial Public Class Main
 
     Private Sub tbRecs_KeyDown( _
     ByVal sender As Object, _
-    ByVal e As System.Windows.Forms.KeyEventArgs) Handles tbCC.KeyDown, tbBCC.KeyDown
+    ByVal e As System.Windows.Forms.KeyEventArgs) Handles tbTo.KeyDown, tbCC.KeyDown, tbBCC.KeyDown
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
         With lbFilter
             If Not .Visible Then Exit Sub
@@ -268,7 +268,7 @@ Partial Public Class Main
         End With
     End Sub
 
-    Private Sub Recs_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbCC.KeyPress, tbBCC.KeyPress
+    Private Sub Recs_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbTo.KeyPress, tbCC.KeyPress, tbBCC.KeyPress
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
         If Not lbFilter.Visible Then Exit Sub
         If lbFilter.Items.Count < 1 Then Exit Sub
@@ -308,7 +308,8 @@ Partial Public Class Main
         rbRecsCC.Click, rbFileCC.Click, tbCC.GotFocus, pInputRecButtonsCC.Click, pUseFileButtonsCC.Click, _
         lRecFileCC.Click, pBCCType.Click, rbRecsBCC.Click, rbFileBCC.Click, tbBCC.GotFocus, _
         pInputRecButtonsBCC.Click, pUseFileButtonsBCC.Click, lRecFileBCC.Click, lBCC.Click, lDT.Click, _
-        dtpT.GotFocus, dtpD.GotFocus, rbCustom.Click, rbActual.Click, cbOBO.Click
+        dtpT.GotFocus, dtpD.GotFocus, rbCustom.Click, rbActual.Click, cbOBO.Click, cbRRR.Click, lTo.Click, pToType.Click, _
+        rbRecs.Click, rbFile.Click, tbTo.GotFocus, pInputRecButtons.Click, pUseFileButtons.Click, lRecFileTo.Click
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
         pColor.Visible = False
         lbFilter.Visible = False
@@ -356,7 +357,7 @@ Partial Public Class Main
         lbFilter.Visible = False
     End Sub
 
-    Private Sub bViewAccs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bViewAccs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bViewAccs.Click
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
         Tag = 0
         Options.ShowDialog()

@@ -24,7 +24,8 @@ Partial Public Class Main
             bSelRecFileCC.Click, bHelpBCC.Click, bSaveRecBCC.Click, bSelRecBCC.Click, bClsRecBCC.Click, _
             bViewRecFileBCC.Click, bSelRecFileBCC.Click, bRename.Click, bAdd.Click, bRemove.Click, bDelS.Click, _
             bAddS.Click, bClsS.Click, bClsFileBCC.Click, bClsFileCC.Click, bClsFileTo.Click, bHelpTime.Click, _
-            bDelQ.Click, bClsQ.Click
+            bDelQ.Click, bClsQ.Click, bSelRec.Click, bSaveRec.Click, bClsRec.Click, bSelRecFileTo.Click, bViewRecFile.Click, _
+            bFiles.Click, bFolders.Click, bRun.Click, bDel.Click, bCls.Click, bLine.Click, bBackground.Click
 
         Dim c As Control = sender
         Dim cmd As String = String.Empty

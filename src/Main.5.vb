@@ -7,7 +7,8 @@ Imports TSSFL
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    Private Sub Colors_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lMore.Click, lWh.Click, lAq.Click, lFu.Click, lBlu.Click, lYe.Click, lLi.Click, lRe.Click, lSi.Click, lGra.Click, lTe.Click, lPu.Click, lNa.Click, lOl.Click, lGr.Click, lMa.Click, lBl.Click, lWhC.Click, lAqC.Click, lFuC.Click
+    Private Sub Colors_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lMore.Click, lWh.Click, lAq.Click, lFu.Click, lBlu.Click, lYe.Click, lLi.Click, lRe.Click, lSi.Click, lGra.Click, lTe.Click, lPu.Click, lNa.Click, lOl.Click, lGr.Click, lMa.Click, lBl.Click, lWhC.Click, lAqC.Click, lFuC.Click, _
+        lBluC.Click, lYeC.Click, lLiC.Click, lReC.Click, lSiC.Click, lGraC.Click, lTeC.Click, lPuC.Click, lNaC.Click, lOlC.Click, lGrC.Click, lMaC.Click, lBlC.Click
         ' Errors are suppressed unless the start path ends in "Debug", so a failing step in a
         ' release build is skipped silently. Every handler in this class opens with the same
         ' guard.
@@ -401,14 +402,14 @@ jmpSign:
     End Sub
 
     ''' <summary>
-    ''' tbCC and tbBCC are also handled by Recs_TextChanged, so both handlers run for those boxes.
+    ''' tbTo, tbCC and tbBCC are also handled by Recs_TextChanged, so both handlers run for those boxes.
     ''' </summary>
-    Private Sub TB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSource.TextChanged, tbBody.TextChanged, tbCC.TextChanged, tbBCC.TextChanged
+    Private Sub TB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSource.TextChanged, tbBody.TextChanged, tbTo.TextChanged, tbCC.TextChanged, tbBCC.TextChanged
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Declarer.templateChanged = True
     End Sub
 
-    Private Sub Recs_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbCC.TextChanged, tbBCC.TextChanged
+    Private Sub Recs_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbTo.TextChanged, tbCC.TextChanged, tbBCC.TextChanged
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' The suggestion list is hidden on every keystroke and shown again only when matches
         ' exist.

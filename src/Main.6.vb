@@ -247,7 +247,7 @@ Partial Public Class Main
         _activeTB.Select()
     End Sub
 
-    Private Sub Recs_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCC.DoubleClick, tbBCC.DoubleClick
+    Private Sub Recs_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbTo.DoubleClick, tbCC.DoubleClick, tbBCC.DoubleClick
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         lbFilter.Visible = False
@@ -452,7 +452,7 @@ Partial Public Class Main
 
 #End Region
 
-    Private Sub SelFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lRecFileCC.Click, lRecFileBCC.Click
+    Private Sub SelFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lRecFileTo.Click, lRecFileCC.Click, lRecFileBCC.Click
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         Dim sel As Button, sel0 As Control = CType(sender, Control)

@@ -73,7 +73,7 @@ Partial Public Class Main
         Me.Activate()
     End Sub
 
-    Private Sub Me_Resize(sender As Object, e As System.EventArgs)
+    Private Sub Me_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' A minimized window is hidden. ni_Click shows it again.
         If Me.WindowState = FormWindowState.Minimized Then Me.Hide()
