@@ -74,13 +74,13 @@ Namespace TSSFL.Net.Mail
                 _host = host : _port = port
                 RaiseEvent Progress(1, "Connecting to " & host & ":" & port)
                 If ProxyHost.Length > 0 Then
-                    Dim cred As NetworkCredential = Nothing
-                    If ProxyUser.Length > 0 Then cred = New NetworkCredential(ProxyUser, ProxyPasswd)
+                    ' MailKit's proxy clients refuse Nothing for credentials: without a user they
+                    ' are made without them.
                     Dim proxy As ProxyClient
                     If ProxyProtocol = Starksoft.Net.Proxy.ProxyType.Socks5 Then
-                        proxy = New Socks5Client(ProxyHost, ProxyPort, cred)
+                        proxy = If(ProxyUser.Length > 0, New Socks5Client(ProxyHost, ProxyPort, New NetworkCredential(ProxyUser, ProxyPasswd)), New Socks5Client(ProxyHost, ProxyPort))
                     Else
-                        proxy = New HttpProxyClient(ProxyHost, ProxyPort, cred)
+                        proxy = If(ProxyUser.Length > 0, New HttpProxyClient(ProxyHost, ProxyPort, New NetworkCredential(ProxyUser, ProxyPasswd)), New HttpProxyClient(ProxyHost, ProxyPort))
                     End If
                     _stream = proxy.Connect(host, port)
                 Else

@@ -89,9 +89,12 @@ Namespace My
             End Set
         End Property
 
+        ' Stored as XML: as a string, Mono's settings store drops the trailing tab (the empty user) of
+        ' a default proxy when it reads the file back.
         <Global.System.Configuration.UserScopedSettingAttribute(),
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute("")>
+         Global.System.Configuration.DefaultSettingValueAttribute(""),
+         Global.System.Configuration.SettingsSerializeAsAttribute(Global.System.Configuration.SettingsSerializeAs.Xml)>
         Public Property defProxy() As String
             Get
                 Return CType(Me("defProxy"), String)
