@@ -5,6 +5,12 @@ Namespace TSSFL.UIControl
 
     Public Class TListView
         Inherits ListView
+
+        ''' <summary>An empty list finds nothing, as on Windows (Mono's ListView throws there).</summary>
+        Public Overloads Function FindItemWithText(ByVal text As String, ByVal includeSubItemsInSearch As Boolean, ByVal startIndex As Integer, ByVal isPrefixSearch As Boolean) As ListViewItem
+            If Items.Count = 0 Then Return Nothing
+            Return MyBase.FindItemWithText(text, includeSubItemsInSearch, startIndex, isPrefixSearch)
+        End Function
     End Class
 
     ''' <summary>Sorts list items by the text of one column, in the given order.</summary>
