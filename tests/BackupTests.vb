@@ -1,0 +1,56 @@
+Imports System.IO
+Imports System.Reflection
+
+Public Class BackupTests
+    ''' <summary>
+    ''' Picks these folders in the next folder dialogs and clicks OK, as a user does. Mono shows a
+    ''' FolderBrowserDialog in a form of its own internal type (CommonDialog+DialogForm, whose field
+    ''' "owner" is the dialog), which UI.OnDialog cannot name; a timer on the UI thread answers it.
+    ''' </summary>
+    Private Shared Sub PickFolders(ByVal ParamArray folders() As String)
+        Dim left As New Queue(Of String)(folders)
+        Dim answered As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Visible OrElse f.GetType().Name <> "DialogForm" OrElse Not answered.Add(f) Then Continue For
+                                   Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                   CType(dlg, FolderBrowserDialog).SelectedPath = left.Dequeue()
+                                   If left.Count = 0 Then t.Stop()
+                                   f.AcceptButton.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub DataIsBackedUpIntoAFolderAndRestoredButNotIntoADriveRoot()
+        Program.Start(Sub(folder)
+                          Directory.CreateDirectory(Path.Combine(folder, "templates"))
+                          File.WriteAllText(Path.Combine(folder, "templates", "Welcome.amsse"), "<SE_TEMP />")
+                          File.WriteAllText(Path.Combine(folder, "prompts.txt"), "Bob Stone <bob@example.com>" & vbCrLf)
+                      End Sub)
+        Dim target As String = Path.Combine(Program.Home, "backup-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(target)
+        UI.Run(Sub()
+                   UI.Reply(MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok)
+                   ' "C:\" is a drive root, refused as every selected path of length 3 is. (Mono's dialog gives the
+                   ' root of this file system as "/", which that rule lets through.)
+                   PickFolders("C:\", target, target)
+                   UI.OnDialog(Of BackupRestore)(Sub(f) f.BeginInvoke(Sub()
+                                                                          f.bBack.PerformClick()
+                                                                          f.bBack.PerformClick()
+                                                                          File.Delete(Path.Combine(Program.DataFolder, "templates", "Welcome.amsse"))
+                                                                          File.Delete(Path.Combine(Program.DataFolder, "prompts.txt"))
+                                                                          f.bRestore.PerformClick()
+                                                                          f.Close()
+                                                                      End Sub))
+                   UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbBR)
+               End Sub)
+        Assert.Equal(New String() {Nosa("back_root"), Nosa("backed_up_ok"), Nosa("override"), Nosa("restored_ok")}, UI.Messages.ToArray())
+        Assert.True(File.Exists(Path.Combine(target, "amsse.xml")))
+        Assert.True(Directory.Exists(Path.Combine(target, "logs")))
+        Assert.Equal("<SE_TEMP />", File.ReadAllText(Path.Combine(Program.DataFolder, "templates", "Welcome.amsse")))
+        Assert.Equal("Bob Stone <bob@example.com>", Declarer.prompts(0))
+    End Sub
+End Class
