@@ -25,7 +25,9 @@ Public Class BackupTests
 
     <Fact>
     Public Sub DataIsBackedUpIntoAFolderAndRestoredButNotIntoADriveRoot()
+        ' With an account, so that no question to create one comes up in between.
         Program.Start(Sub(folder)
+                          SmtpServer.WithAccounts(SmtpServer.AccountXml("ann@example.com", 25))(folder)
                           Directory.CreateDirectory(Path.Combine(folder, "templates"))
                           File.WriteAllText(Path.Combine(folder, "templates", "Welcome.amsse"), "<SE_TEMP />")
                           File.WriteAllText(Path.Combine(folder, "prompts.txt"), "Bob Stone <bob@example.com>" & vbCrLf)
