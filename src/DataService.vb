@@ -1596,25 +1596,25 @@ Finish:
 
                 Select Case vStr(0).Trim
                     Case "{My First Name}"
-                        QueryMacro("My first name").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_my_first_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Last Name}"
-                        QueryMacro("My last name").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_my_last_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Full Name}"
-                        QueryMacro("My full name").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_my_full_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Email Address}"
-                        QueryMacro("My eMail address").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_my_email_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Website}"
-                        QueryMacro("My website").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_web_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Company Name}"
-                        QueryMacro("My company name").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_comp_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Tel No.}"
-                        QueryMacro("My tel No.").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_tel_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Mobile Phone}"
-                        QueryMacro("My mobile phone").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_mobile_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Fax No.}"
-                        QueryMacro("My fax No.").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_fax_").Attributes("text").Value = vStr(1).Trim
                     Case "{My Bank Account}"
-                        QueryMacro("My bank account").Attributes("text").Value = vStr(1).Trim
+                        QueryMacro("_bank_").Attributes("text").Value = vStr(1).Trim
                     Case Else
                         If xd("SE_DATA")("Macros").HasChildNodes Then
                             id = "M" & CInt(xd("SE_DATA")("Macros").LastChild.Name.Substring(1)) + 1

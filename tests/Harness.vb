@@ -131,6 +131,7 @@ End Module
 ''' <summary>The program, started through its own start-up on a fresh data folder.</summary>
 Public Module Program
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "amsse-tests-" & Process.GetCurrentProcess().Id)
+    Private _main As Main
 
     ''' <summary>The data folder the program uses (where start-up looks for amsse.xml).</summary>
     Public ReadOnly Property DataFolder As String
@@ -155,10 +156,11 @@ Public Module Program
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Home, "config"))
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Home, "data"))
         UI.Run(Sub()
-                   If My.Forms.Main IsNot Nothing AndAlso My.Forms.Main.Visible Then
-                       Declarer.templateChanged = False
-                       My.Forms.Main.Close()
-                   End If
+                   ' The last main window goes, with its timers, so nothing of it shows up later.
+                   If _main Is Nothing Then Return
+                   _main.tStart.Stop() : _main.t.Stop()
+                   Declarer.templateChanged = False
+                   _main.Close()
                    My.Forms.Main = Nothing
                End Sub)
         If Directory.Exists(DataFolder) Then Directory.Delete(DataFolder, True)
@@ -169,7 +171,8 @@ Public Module Program
                    My.Settings.Reset()
                    Dim app As New My.MyApplication()
                    UI.Invoke(app, "OnStartup", New ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)(New String() {})))
-                   My.Forms.Main.Show()
+                   _main = My.Forms.Main
+                   _main.Show()
                    UI.Pump(500)
                End Sub)
     End Sub

@@ -16,7 +16,7 @@ Public Class ImportV6Tests
                               WriteV6(v6, "smtp.dll", String.Join(vbTab, "mail.example.com", "587", "T", "Y", "ann", "secret", "Ann Lee", "ann@example.com", "", "", "/SAEND"))
                               WriteV6(v6, "proxy.dll", String.Join(vbTab, "Socks5", "proxy.example.com", "1080", "N", "", "", "/PSEND"))
                               WriteV6(v6, "prompts.dll", "Bob Stone <bob@example.com>", "carol@example.com")
-                              WriteV6(v6, "macros.dll", String.Join(vbTab, "{Project}", "Apollo", "Other", "U"))
+                              WriteV6(v6, "macros.dll", String.Join(vbTab, "{My First Name}", "Ann", "My info", "U"), String.Join(vbTab, "{Project}", "Apollo", "Other", "U"))
                               WriteV6(v6, "options.dll", "[Other]", "Startup=Main", "Font Name=Tahoma", "Font Size=12", "Format=Rich", "Del Folder=True",
                                       "[Proxy Server]", "Use=True", "[Signature]", "AutoAdd=True", "Default=Office",
                                       "[SMTP Account]", "Default=" & String.Join(vbTab, "mail.example.com", "587", "T", "Y", "ann", "secret", "Ann Lee", "ann@example.com"),
@@ -38,6 +38,7 @@ Public Class ImportV6Tests
                    Assert.Equal("s5", QueryProxy("proxy.example.com", "1080", "").Attributes("protocol").Value)
                    Assert.Equal(New String() {"Bob Stone <bob@example.com>", "carol <carol@example.com>"}, Declarer.prompts.Where(Function(p) p.Length > 0).ToArray())
                    Assert.Equal("Apollo|O", QueryMacro("Project").Attributes("text").Value & "|" & QueryMacro("Project").Attributes("category").Value)
+                   Assert.Equal("Ann", QueryMacro("_my_first_").Attributes("text").Value)
                    Assert.Equal("Ann Lee, Office", QuerySign("Office").Attributes("content").Value)
                    With My.Settings
                        Assert.Equal("M|Tahoma|12|R|True|True|True|Office|ann@example.com|V6-KEY-1234",
