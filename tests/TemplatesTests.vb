@@ -1,0 +1,169 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>The main window's template jobs: templates, Insert, Find and the Toggle menu.</summary>
+Public Class TemplatesTests
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XSetInputFocus Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal revertTo As Integer, ByVal time As IntPtr) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
+
+    ''' <summary>
+    ''' Gives the form the X input focus, as a window manager does when the user clicks it: Mono's
+    ''' SendKeys types into the active window only, and under a bare Xvfb no window is active.
+    ''' </summary>
+    Private Shared Sub Activate(ByVal f As Form)
+        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        XSetInputFocus(display, f.Handle, 2, IntPtr.Zero)
+        XCloseDisplay(display)
+        UI.Pump(200)
+    End Sub
+
+    ''' <summary>Picks a file in the next open-file dialog (Mono's own dialog form) as a user does.</summary>
+    Friend Shared Sub ChooseFile(ByVal file As String)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                               If f Is Nothing Then Exit Sub
+                               t.Stop()
+                               Dim dialog As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                               CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = file
+                               CType(f.AcceptButton, Button).PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean))
+        For i As Integer = 1 To 40
+            If done() Then Exit Sub
+            UI.Pump(50)
+        Next
+    End Sub
+
+    Private Shared Sub Save(Optional ByVal item As String = "tsmiSave")
+        With My.Forms.Main
+            UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbSave, New ToolStripItemClickedEventArgs(.tsddbSave.DropDownItems(item)))
+        End With
+    End Sub
+
+    Private Shared Sub Click(ByVal button As Control)
+        UI.Invoke(My.Forms.Main, "Buttons_Click", button, EventArgs.Empty)
+    End Sub
+
+    Private Shared Function Saved(ByVal name As String) As String
+        Dim file As String = Path.Combine(Program.DataFolder, "templates", name & ".amsse")
+        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), Nothing)
+    End Function
+
+    <Fact>
+    Public Sub TemplatesAreSavedSwitchedRenamedAndDeleted()
+        Program.Start(SmtpServer.WithAccounts(SmtpServer.AccountXml("ann@example.com", 25)))
+        UI.Run(Sub()
+                   With My.Forms.Main
+                       .tbSubject.Text = "Spring news"
+                       .tbBody.Text = "Spring is here."
+                       UI.Reply("Spring")
+                       Save()
+                       Assert.Contains("<Content>Spring is here.</Content>", Saved("Spring"))
+                       Assert.EndsWith(" - Spring", .Text)
+
+                       UI.Reply()
+                       UI.Invoke(My.Forms.Main, "ToolbarClicked", .tsbNew)
+                       Assert.Equal("", .tbSubject.Text)
+                       .tbSubject.Text = "Autumn news"
+                       UI.Reply("Autumn")
+                       Save("tsmiSaveAs")
+                       Assert.Equal({"Autumn", "Spring"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+
+                       ' Leaving an edited template saves it.
+                       .tbBody.Text = "Leaves fall."
+                       .tlvTemps.Items(0).Selected = False
+                       .tlvTemps.Items(1).Selected = True
+                       Assert.Contains("<Content>Leaves fall.</Content>", Saved("Autumn"))
+                       Assert.Equal("Spring is here.", .tbBody.Text)
+
+                       UI.Reply("Summer")
+                       Click(.bRename)
+                       Assert.Null(Saved("Spring"))
+                       Assert.Contains("<Subject>Spring news</Subject>", Saved("Summer"))
+
+                       UI.Reply(MsgBoxResult.Yes)
+                       Click(.bRemove)
+                       Assert.Null(Saved("Summer"))
+                       Assert.Equal({"Autumn"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+
+                       UI.Reply()
+                       UI.Invoke(My.Forms.Main, "ToolbarClicked", .tsbNew)
+                       Save()
+                       Assert.Contains(Nosa("need_info"), UI.Messages)
+                   End With
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub InsertPastesASignatureAndAMacroAtTheCaretOfThePlainBodyAndTextFromAFileThroughTheClipboard()
+        Dim note As String = Path.Combine(Program.Home, "note.txt")
+        Program.Start(Sub(folder)
+                          Dim data As String = File.ReadAllText(Path.Combine(folder, "amsse.xml"))
+                          File.WriteAllText(Path.Combine(folder, "amsse.xml"), data.Replace("<Signs />", "<Signs><S1 name=""Best"" type=""T"" content=""Best regards, Ann"" /></Signs>"))
+                          File.WriteAllText(note, "From a file.")
+                      End Sub)
+        UI.Run(Sub()
+                   With My.Forms.Main
+                       ' Start-up's prompt for a first account comes after 2 s, from this window and from
+                       ' the last test's: it would take the keystrokes, so it is let come first.
+                       UI.Pump(2100)
+                       Activate(My.Forms.Main)
+                       .tbBody.Text = "Hi "
+                       .tbBody.Focus() : .tbBody.SelectionStart = 3
+                       UI.Invoke(My.Forms.Main, "tsmiSign_DropDownItemClicked", .tsmiSign, New ToolStripItemClickedEventArgs(.tsmiSign.DropDownItems(0)))
+                       PumpUntil(Function() .tbBody.Text.Length > 3)
+                       UI.Invoke(My.Forms.Main, "Macros_DropDownItemClicked", .tsmiRec, New ToolStripItemClickedEventArgs(.tsmiRec.DropDownItems(0)))
+                       PumpUntil(Function() .tbBody.Text.EndsWith("}"))
+                       Assert.Equal("Hi Best regards, Ann{" & Nosa("_first_") & "}", .tbBody.Text)
+                       ' Mono loses the Ctrl+V sent while the file dialog closes: the text waits on the clipboard.
+                       ChooseFile(note)
+                       UI.Invoke(My.Forms.Main, "tsmiText_Click", .tsmiText, EventArgs.Empty)
+                       Assert.Equal("From a file.", Clipboard.GetText())
+                   End With
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FindSelectsEachMatchInThePlainBody()
+        Program.Start()
+        UI.Run(Sub()
+                   With My.Forms.Main
+                       .tbBody.Text = "one two one two"
+                       UI.Reply("two")
+                       UI.Invoke(My.Forms.Main, "ToolbarClicked", .tsbFind)
+                       Assert.Equal({4, 3}, {.tbBody.SelectionStart, .tbBody.SelectionLength})
+                       ' F3 looks for the selected text again, past the selection.
+                       UI.Reply()
+                       UI.Invoke(My.Forms.Main, "tsmiShortcuts_DropDownItemClicked", .tsmiShortcuts, New ToolStripItemClickedEventArgs(.tsmiFindS))
+                       Assert.Equal({12, 3}, {.tbBody.SelectionStart, .tbBody.SelectionLength})
+                   End With
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TogglingAPaneHidesItAndTogglingAgainBringsItBack()
+        Program.Start()
+        UI.Run(Sub()
+                   With My.Forms.Main
+                       Dim layout As Func(Of Integer()) = Function() {.scLeft.SplitterDistance, .scLeft.Panel2.Height, .scRight.SplitterDistance, .scRight.Panel2.Width, .scMain.SplitterDistance, .scMain.Panel2.Width}
+                       Dim before As Integer() = layout()
+                       Dim pane As Integer = 0
+                       For Each name As String In {"tsmiTemps", "tsmiSche", "tsmiHeader", "tsmiContent", "tsmiLeft", "tsmiRight"}
+                           Dim item As ToolStripMenuItem = CType(.tsddbToggle.DropDownItems(name), ToolStripMenuItem)
+                           UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbToggle, New ToolStripItemClickedEventArgs(item))
+                           Assert.False(item.Checked)
+                           Assert.True(layout()(pane) < 1, name & " did not hide its pane")
+                           UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbToggle, New ToolStripItemClickedEventArgs(item))
+                           Assert.True(item.Checked)
+                           Assert.Equal(before, layout())
+                           pane += 1
+                       Next
+                   End With
+               End Sub)
+    End Sub
+End Class
