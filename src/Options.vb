@@ -49,6 +49,9 @@ Public Class Options
 
         LoadSMTPs()
         LoadProxies()
+        ' The list gets its handle first: Mono raises ItemSelectionChanged for the signature
+        ' LoadSigns selects, which shows its text, only on a list that has one.
+        Dim h As IntPtr = lvSigns.Handle
         LoadSigns()
         LoadMacrosMenu("Opt")
         LoadFonts()

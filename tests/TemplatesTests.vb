@@ -32,6 +32,16 @@ Public Class TemplatesTests
         t.Start()
     End Sub
 
+    ''' <summary>
+    ''' Program.Start, without start-up's prompt for a first account, which comes 2 s after a start
+    ''' (also from the last test's window, which nothing disposes) and would take answers and keys.
+    ''' </summary>
+    Friend Shared Sub Start(Optional ByVal setup As Action(Of String) = Nothing)
+        UI.Run(Sub() My.Forms.Main.tStart.Stop())
+        Program.Start(setup)
+        UI.Run(Sub() My.Forms.Main.tStart.Stop())
+    End Sub
+
     Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean))
         For i As Integer = 1 To 40
             If done() Then Exit Sub
@@ -56,7 +66,7 @@ Public Class TemplatesTests
 
     <Fact>
     Public Sub TemplatesAreSavedSwitchedRenamedAndDeleted()
-        Program.Start(SmtpServer.WithAccounts(SmtpServer.AccountXml("ann@example.com", 25)))
+        Start()
         UI.Run(Sub()
                    With My.Forms.Main
                        .tbSubject.Text = "Spring news"
@@ -94,7 +104,7 @@ Public Class TemplatesTests
                        UI.Reply()
                        UI.Invoke(My.Forms.Main, "ToolbarClicked", .tsbNew)
                        Save()
-                       Assert.Contains(Nosa("need_info"), UI.Messages)
+                       Assert.Equal({Nosa("need_info")}, UI.Messages.ToArray())
                    End With
                End Sub)
     End Sub
@@ -102,16 +112,13 @@ Public Class TemplatesTests
     <Fact>
     Public Sub InsertPastesASignatureAndAMacroAtTheCaretOfThePlainBodyAndTextFromAFileThroughTheClipboard()
         Dim note As String = Path.Combine(Program.Home, "note.txt")
-        Program.Start(Sub(folder)
+        Start(Sub(folder)
                           Dim data As String = File.ReadAllText(Path.Combine(folder, "amsse.xml"))
                           File.WriteAllText(Path.Combine(folder, "amsse.xml"), data.Replace("<Signs />", "<Signs><S1 name=""Best"" type=""T"" content=""Best regards, Ann"" /></Signs>"))
                           File.WriteAllText(note, "From a file.")
                       End Sub)
         UI.Run(Sub()
                    With My.Forms.Main
-                       ' Start-up's prompt for a first account comes after 2 s, from this window and from
-                       ' the last test's: it would take the keystrokes, so it is let come first.
-                       UI.Pump(2100)
                        Activate(My.Forms.Main)
                        .tbBody.Text = "Hi "
                        .tbBody.Focus() : .tbBody.SelectionStart = 3
@@ -130,7 +137,7 @@ Public Class TemplatesTests
 
     <Fact>
     Public Sub FindSelectsEachMatchInThePlainBody()
-        Program.Start()
+        Start()
         UI.Run(Sub()
                    With My.Forms.Main
                        .tbBody.Text = "one two one two"
@@ -147,7 +154,7 @@ Public Class TemplatesTests
 
     <Fact>
     Public Sub TogglingAPaneHidesItAndTogglingAgainBringsItBack()
-        Program.Start()
+        Start()
         UI.Run(Sub()
                    With My.Forms.Main
                        Dim layout As Func(Of Integer()) = Function() {.scLeft.SplitterDistance, .scLeft.Panel2.Height, .scRight.SplitterDistance, .scRight.Panel2.Width, .scMain.SplitterDistance, .scMain.Panel2.Width}
