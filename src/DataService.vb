@@ -944,9 +944,9 @@ Module DataService
                 Continue For
             End If
             If m.DisplayName.Trim.Length < 1 Then
-                sw.WriteLine(m.User & " <" & m.Address & ">")
+                sw.Write(m.User & " <" & m.Address & ">" & vbCrLf)
             Else
-                sw.WriteLine(m.DisplayName & " <" & m.Address & ">")
+                sw.Write(m.DisplayName & " <" & m.Address & ">" & vbCrLf)
             End If
         Next
         sw.Close()

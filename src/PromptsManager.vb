@@ -65,7 +65,7 @@ Public Class PromptsManager
                 ' selected.
                 lb.SetSelected(lb.Items.Add(rec), True)
                 Dim st As New StreamWriter(promptFile, True, Encoding.UTF8)
-                st.WriteLine(rec)
+                st.Write(rec & vbCrLf)
                 st.Close()
                 LoadPrompts()
 
@@ -84,7 +84,7 @@ Public Class PromptsManager
                     For i As Integer = lb.Items.Count - 1 To 0 Step -1
                         If lb.GetSelected(i) Then
                             ' Each entry is removed together with its trailing CRLF, the line
-                            ' ending WriteLine produces here, so no blank line is left. Only text
+                            ' ending it is written with, so no blank line is left. Only text
                             ' followed by CRLF is matched.
                             rs = rs.Replace(lb.Items(i).ToString & vbCrLf, "")
                             lb.Items.RemoveAt(i)

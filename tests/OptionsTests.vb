@@ -1,28 +1,12 @@
 Imports System.IO
 
 Public Class OptionsTests
-    ''' <summary>
-    ''' Opens Options from the toolbar on the given tab, does there what a user does, and closes it.
-    ''' A timer of its own does the work: the harness answers the boxes this work shows with its
-    ''' timer, which Mono does not tick again inside its own handler (UI.OnDialog).
-    ''' </summary>
+    ''' <summary>Opens Options from the toolbar on the given tab, does there what a user does, and closes it.</summary>
     Private Shared Sub InOptions(ByVal tab As Integer, ByVal work As Action(Of Options))
-        Dim t As New Timer With {.Interval = 50}, err As Exception = Nothing
-        AddHandler t.Tick, Sub()
-                               Dim f As Options = Application.OpenForms.OfType(Of Options).FirstOrDefault(Function(x) x.Visible)
-                               If f Is Nothing Then Exit Sub
-                               t.Stop()
-                               f.tc.SelectedIndex = tab
-                               Try
-                                   work(f)
-                               Catch ex As Exception
-                                   err = ex
-                               End Try
-                               f.Close()
-                           End Sub
-        t.Start()
-        UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbOpt)
-        If err IsNot Nothing Then Throw err
+        TemplatesTests.InDialog(Of Options)(My.Forms.Main.tsbOpt, Sub(f)
+                                                                      f.tc.SelectedIndex = tab
+                                                                      work(f)
+                                                                  End Sub)
     End Sub
 
     Private Shared Sub Click(ByVal f As Options, ByVal button As Button)

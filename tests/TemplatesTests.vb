@@ -42,6 +42,29 @@ Public Class TemplatesTests
         UI.Run(Sub() My.Forms.Main.tStart.Stop())
     End Sub
 
+    ''' <summary>
+    ''' Opens a dialog from the toolbar, does there what a user does, and closes it. A timer of its
+    ''' own does the work: the harness answers the boxes the work shows with its timer, which Mono
+    ''' does not tick again inside its own handler (as in UI.OnDialog).
+    ''' </summary>
+    Friend Shared Sub InDialog(Of T As Form)(ByVal button As ToolStripItem, ByVal work As Action(Of T))
+        Dim timer As New Timer With {.Interval = 50}, err As Exception = Nothing
+        AddHandler timer.Tick, Sub()
+                                   Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       err = ex
+                                   End Try
+                                   f.Close()
+                               End Sub
+        timer.Start()
+        UI.Invoke(My.Forms.Main, "ToolbarClicked", button)
+        If err IsNot Nothing Then Throw err
+    End Sub
+
     Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean))
         For i As Integer = 1 To 40
             If done() Then Exit Sub

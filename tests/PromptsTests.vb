@@ -1,0 +1,41 @@
+Imports System.IO
+
+Public Class PromptsTests
+    Private Shared Sub Click(ByVal f As PromptsManager, ByVal button As Button)
+        UI.Invoke(f, "Buttons_Click", button, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub PromptsAreAddedEditedFoundAndDeletedInTheFileAndTheAutoCompleteList()
+        Dim file As String = Path.Combine(Program.DataFolder, "prompts.txt")
+        TemplatesTests.Start(Sub(folder) IO.File.WriteAllText(Path.Combine(folder, "prompts.txt"), "Bob Stone <bob@example.com>" & vbCrLf & "Carol <carol@example.com>" & vbCrLf))
+        UI.Run(Sub()
+                   TemplatesTests.InDialog(Of PromptsManager)(My.Forms.Main.tsbPrompts,
+                       Sub(f)
+                           UI.Reply("dave@example", "dave@example.com")
+                           Click(f, f.bAdd)
+                           Assert.Equal({Nosa("valid_rec")}, UI.Messages.ToArray())
+                           Assert.Equal("dave <dave@example.com>", f.lb.SelectedItem)
+                           UI.Reply("Dave Hill <dave@example.com>")
+                           Click(f, f.bEdit)
+                           UI.Reply("CAROL")
+                           Click(f, f.bFind)
+                           Assert.Equal({"Carol <carol@example.com>"}, f.lb.SelectedItems.Cast(Of String).ToArray())
+                           UI.Reply(MsgBoxResult.Yes)
+                           Click(f, f.bDel)
+                           Assert.Equal({"Bob Stone <bob@example.com>", "Dave Hill <dave@example.com>"}, f.lb.Items.Cast(Of String).ToArray())
+                       End Sub)
+                   Assert.Equal("Bob Stone <bob@example.com>" & vbCrLf & "Dave Hill <dave@example.com>" & vbCrLf, IO.File.ReadAllText(file))
+                   Assert.Equal({"Bob Stone <bob@example.com>", "Dave Hill <dave@example.com>", ""}, Declarer.prompts)
+
+                   ' A saved template adds its new recipients.
+                   With My.Forms.Main
+                       .rbRecs.Checked = True
+                       .tbTo.Text = "erin@example.com, bob@example.com"
+                       UI.Reply("Note")
+                       UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbSave, New ToolStripItemClickedEventArgs(.tsmiSave))
+                   End With
+                   Assert.Equal("erin <erin@example.com>", Declarer.prompts(2))
+               End Sub)
+    End Sub
+End Class
