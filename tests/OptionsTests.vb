@@ -3,7 +3,7 @@ Imports System.IO
 Public Class OptionsTests
     ''' <summary>Opens Options from the toolbar on the given tab, does there what a user does, and closes it.</summary>
     Private Shared Sub InOptions(ByVal tab As Integer, ByVal work As Action(Of Options))
-        TemplatesTests.InDialog(Of Options)(My.Forms.Main.tsbOpt, Sub(f)
+        TemplatesTests.InDialog(Of Options)(Sub() TemplatesTests.Click(My.Forms.Main.tsbOpt), Sub(f)
                                                                       f.tc.SelectedIndex = tab
                                                                       work(f)
                                                                   End Sub)
@@ -57,7 +57,7 @@ Public Class OptionsTests
                    Assert.Single(Declarer.xd("SE_DATA")("Signs").ChildNodes)
 
                    UI.Reply()
-                   UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbNew)
+                   TemplatesTests.Click(My.Forms.Main.tsbNew)
                    Assert.Equal("Yours faithfully, Ann Lee", My.Forms.Main.tbBody.Text)
                End Sub)
     End Sub

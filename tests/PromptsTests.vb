@@ -10,7 +10,7 @@ Public Class PromptsTests
         Dim file As String = Path.Combine(Program.DataFolder, "prompts.txt")
         TemplatesTests.Start(Sub(folder) IO.File.WriteAllText(Path.Combine(folder, "prompts.txt"), "Bob Stone <bob@example.com>" & vbCrLf & "Carol <carol@example.com>" & vbCrLf))
         UI.Run(Sub()
-                   TemplatesTests.InDialog(Of PromptsManager)(My.Forms.Main.tsbPrompts,
+                   TemplatesTests.InDialog(Of PromptsManager)(Sub() TemplatesTests.Click(My.Forms.Main.tsbPrompts),
                        Sub(f)
                            UI.Reply("dave@example", "dave@example.com")
                            Click(f, f.bAdd)
@@ -33,7 +33,7 @@ Public Class PromptsTests
                        .rbRecs.Checked = True
                        .tbTo.Text = "erin@example.com, bob@example.com"
                        UI.Reply("Note")
-                       UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbSave, New ToolStripItemClickedEventArgs(.tsmiSave))
+                       TemplatesTests.Click(.tsmiSave)
                    End With
                    Assert.Equal("erin <erin@example.com>", Declarer.prompts(2))
                End Sub)

@@ -43,11 +43,11 @@ Public Class TemplatesTests
     End Sub
 
     ''' <summary>
-    ''' Opens a dialog from the toolbar, does there what a user does, and closes it. A timer of its
+    ''' Opens a dialog (open clicks what opens it), does there what a user does, and closes it. A timer of its
     ''' own does the work: the harness answers the boxes the work shows with its timer, which Mono
     ''' does not tick again inside its own handler (as in UI.OnDialog).
     ''' </summary>
-    Friend Shared Sub InDialog(Of T As Form)(ByVal button As ToolStripItem, ByVal work As Action(Of T))
+    Friend Shared Sub InDialog(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
         Dim timer As New Timer With {.Interval = 50}, err As Exception = Nothing
         AddHandler timer.Tick, Sub()
                                    Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
@@ -61,7 +61,7 @@ Public Class TemplatesTests
                                    f.Close()
                                End Sub
         timer.Start()
-        UI.Invoke(My.Forms.Main, "ToolbarClicked", button)
+        open()
         If err IsNot Nothing Then Throw err
     End Sub
 
@@ -72,10 +72,13 @@ Public Class TemplatesTests
         Next
     End Sub
 
-    Private Shared Sub Save(Optional ByVal item As String = "tsmiSave")
-        With My.Forms.Main
-            UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbSave, New ToolStripItemClickedEventArgs(.tsddbSave.DropDownItems(item)))
-        End With
+    ''' <summary>Clicks a toolbar button or an item of a toolbar menu.</summary>
+    Friend Shared Sub Click(ByVal item As ToolStripItem)
+        If TypeOf item.OwnerItem Is ToolStripDropDownButton Then
+            UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", item.OwnerItem, New ToolStripItemClickedEventArgs(item))
+        Else
+            UI.Invoke(My.Forms.Main, "ToolbarClicked", item)
+        End If
     End Sub
 
     Private Shared Sub Click(ByVal button As Control)
@@ -95,16 +98,16 @@ Public Class TemplatesTests
                        .tbSubject.Text = "Spring news"
                        .tbBody.Text = "Spring is here."
                        UI.Reply("Spring")
-                       Save()
+                       Click(.tsmiSave)
                        Assert.Contains("<Content>Spring is here.</Content>", Saved("Spring"))
                        Assert.EndsWith(" - Spring", .Text)
 
                        UI.Reply()
-                       UI.Invoke(My.Forms.Main, "ToolbarClicked", .tsbNew)
+                       Click(.tsbNew)
                        Assert.Equal("", .tbSubject.Text)
                        .tbSubject.Text = "Autumn news"
                        UI.Reply("Autumn")
-                       Save("tsmiSaveAs")
+                       Click(.tsmiSaveAs)
                        Assert.Equal({"Autumn", "Spring"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
 
                        ' Leaving an edited template saves it.
@@ -125,8 +128,8 @@ Public Class TemplatesTests
                        Assert.Equal({"Autumn"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
 
                        UI.Reply()
-                       UI.Invoke(My.Forms.Main, "ToolbarClicked", .tsbNew)
-                       Save()
+                       Click(.tsbNew)
+                       Click(.tsmiSave)
                        Assert.Equal({Nosa("need_info")}, UI.Messages.ToArray())
                    End With
                End Sub)
@@ -165,7 +168,7 @@ Public Class TemplatesTests
                    With My.Forms.Main
                        .tbBody.Text = "one two one two"
                        UI.Reply("two")
-                       UI.Invoke(My.Forms.Main, "ToolbarClicked", .tsbFind)
+                       Click(.tsbFind)
                        Assert.Equal({4, 3}, {.tbBody.SelectionStart, .tbBody.SelectionLength})
                        ' F3 looks for the selected text again, past the selection.
                        UI.Reply()
@@ -185,10 +188,10 @@ Public Class TemplatesTests
                        Dim pane As Integer = 0
                        For Each name As String In {"tsmiTemps", "tsmiSche", "tsmiHeader", "tsmiContent", "tsmiLeft", "tsmiRight"}
                            Dim item As ToolStripMenuItem = CType(.tsddbToggle.DropDownItems(name), ToolStripMenuItem)
-                           UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbToggle, New ToolStripItemClickedEventArgs(item))
+                           Click(item)
                            Assert.False(item.Checked)
                            Assert.True(layout()(pane) < 1, name & " did not hide its pane")
-                           UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", .tsddbToggle, New ToolStripItemClickedEventArgs(item))
+                           Click(item)
                            Assert.True(item.Checked)
                            Assert.Equal(before, layout())
                            pane += 1
