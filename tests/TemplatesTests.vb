@@ -43,9 +43,9 @@ Public Class TemplatesTests
     End Sub
 
     ''' <summary>
-    ''' Opens a dialog (open clicks what opens it), does there what a user does, and closes it. A timer of its
-    ''' own does the work: the harness answers the boxes the work shows with its timer, which Mono
-    ''' does not tick again inside its own handler (as in UI.OnDialog).
+    ''' Opens a dialog (open clicks what opens it), does there what a user does, and closes it.
+    ''' A timer of its own does the work: the harness answers the boxes the work shows with its
+    ''' timer, which Mono does not tick again inside its own handler (as in UI.OnDialog).
     ''' </summary>
     Friend Shared Sub InDialog(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
         Dim timer As New Timer With {.Interval = 50}, err As Exception = Nothing
@@ -139,10 +139,10 @@ Public Class TemplatesTests
     Public Sub InsertPastesASignatureAndAMacroAtTheCaretOfThePlainBodyAndTextFromAFileThroughTheClipboard()
         Dim note As String = Path.Combine(Program.Home, "note.txt")
         Start(Sub(folder)
-                          Dim data As String = File.ReadAllText(Path.Combine(folder, "amsse.xml"))
-                          File.WriteAllText(Path.Combine(folder, "amsse.xml"), data.Replace("<Signs />", "<Signs><S1 name=""Best"" type=""T"" content=""Best regards, Ann"" /></Signs>"))
-                          File.WriteAllText(note, "From a file.")
-                      End Sub)
+                  Dim data As String = File.ReadAllText(Path.Combine(folder, "amsse.xml"))
+                  File.WriteAllText(Path.Combine(folder, "amsse.xml"), data.Replace("<Signs />", "<Signs><S1 name=""Best"" type=""T"" content=""Best regards, Ann"" /></Signs>"))
+                  File.WriteAllText(note, "From a file.")
+              End Sub)
         UI.Run(Sub()
                    With My.Forms.Main
                        Activate(My.Forms.Main)
