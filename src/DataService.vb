@@ -969,7 +969,7 @@ Module DataService
                         If vt.Length < 1 Then
                             GoTo Finish
                         Else
-                            If .tlvTemps.Items.Count > 0 AndAlso .tlvTemps.FindItemWithText(vt, False, 0, False) IsNot Nothing Then
+                            If .tlvTemps.FindItemWithText(vt, False, 0, False) IsNot Nothing Then
                                 Select Case MsgBox(Nosa("temp_exists"), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
                                     Case MsgBoxResult.Yes
                                         Exit While
@@ -1092,7 +1092,7 @@ Module DataService
 
                     xd.Save(tPath & vt & ".amsse")
 
-                    If .tlvTemps.Items.Count = 0 OrElse .tlvTemps.FindItemWithText(vt, False, 0, False) Is Nothing Then
+                    If .tlvTemps.FindItemWithText(vt, False, 0, False) Is Nothing Then
                         .tlvTemps.Items.Add(vt).Selected = True
                     End If
 
