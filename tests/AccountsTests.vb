@@ -1,24 +1,13 @@
 Imports System.Xml
 
 Public Class AccountsTests
-    ''' <summary>
-    ''' What a user does in the next dialog of type T. The harness hands each form over once, and the
-    ''' program shows its dialogs' default instances again and again, so the next one is made afresh.
-    ''' The steps are posted to the dialog rather than run in the hand-over, so that the dialogs and
-    ''' message boxes they open are answered too.
-    ''' </summary>
-    Friend Shared Sub InDialog(Of T As Form)(ByVal steps As Action(Of T))
-        My.Forms.GetType().GetProperty(GetType(T).Name).SetValue(My.Forms, Nothing)
-        UI.OnDialog(Of T)(Sub(f) f.BeginInvoke(Sub() steps(f)))
-    End Sub
-
     ''' <summary>Opens Options from the toolbar as a user does, runs steps in it, then closes it.</summary>
     Friend Shared Sub InOptions(ByVal steps As Action(Of Options))
         UI.Run(Sub()
-                   InDialog(Of Options)(Sub(o)
-                                            steps(o)
-                                            o.Close()
-                                        End Sub)
+                   UI.OnDialog(Of Options)(Sub(o)
+                                               steps(o)
+                                               o.Close()
+                                           End Sub)
                    UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbOpt)
                End Sub)
     End Sub
@@ -33,27 +22,27 @@ Public Class AccountsTests
         Dim gmail() As Object = Nothing, edited() As Object = Nothing
         InOptions(Sub(o)
                       ' Add a Gmail account: its server, port and protocol come filled in.
-                      InDialog(Of SMTPEditor)(Sub(f)
-                                                  gmail = {f.tbServer.Text, f.tbPort.Text, f.rbSSL.Checked, f.tbUser.Enabled}
-                                                  f.tbUser.Text = "ann" : f.tbPasswd.Text = "pässwört"
-                                                  f.tbDisp.Text = "Ann Lee" : f.tbEmail.Text = "ann@example.com"
-                                                  f.bOK.PerformClick()
-                                              End Sub)
+                      UI.OnDialog(Of SMTPEditor)(Sub(f)
+                                                     gmail = {f.tbServer.Text, f.tbPort.Text, f.rbSSL.Checked, f.tbUser.Enabled}
+                                                     f.tbUser.Text = "ann" : f.tbPasswd.Text = "pässwört"
+                                                     f.tbDisp.Text = "Ann Lee" : f.tbEmail.Text = "ann@example.com"
+                                                     f.bOK.PerformClick()
+                                                 End Sub)
                       UI.Invoke(o, "cmsSA_ItemClicked", o.cmsSA, New ToolStripItemClickedEventArgs(o.tsmiG))
 
                       ' Edit it: the fields come from the data file.
-                      InDialog(Of SMTPEditor)(Sub(f)
-                                                  edited = {f.tbUser.Text, f.tbPasswd.Text, f.tbDisp.Text, f.rbSSL.Checked, f.cbAuth.Checked}
-                                                  f.tbServer.Text = "127.0.0.1" : f.tbPort.Text = "2525" : f.rbNone.Checked = True
-                                                  f.bOK.PerformClick()
-                                              End Sub)
+                      UI.OnDialog(Of SMTPEditor)(Sub(f)
+                                                     edited = {f.tbUser.Text, f.tbPasswd.Text, f.tbDisp.Text, f.rbSSL.Checked, f.cbAuth.Checked}
+                                                     f.tbServer.Text = "127.0.0.1" : f.tbPort.Text = "2525" : f.rbNone.Checked = True
+                                                     f.bOK.PerformClick()
+                                                 End Sub)
                       UI.Invoke(o, "Buttons_Click", o.bSAEdit, EventArgs.Empty)
 
                       ' Copy it under another address: a new account.
-                      InDialog(Of SMTPEditor)(Sub(f)
-                                                  f.tbEmail.Text = "bob@example.com" : f.tbDisp.Text = "Bob Stone"
-                                                  f.bOK.PerformClick()
-                                              End Sub)
+                      UI.OnDialog(Of SMTPEditor)(Sub(f)
+                                                     f.tbEmail.Text = "bob@example.com" : f.tbDisp.Text = "Bob Stone"
+                                                     f.bOK.PerformClick()
+                                                 End Sub)
                       UI.Invoke(o, "Buttons_Click", o.bSACopy, EventArgs.Empty)
                   End Sub)
         Assert.Equal(New Object() {"smtp.gmail.com", "465", True, True}, gmail)
@@ -76,16 +65,15 @@ Public Class AccountsTests
         Program.Start(SmtpServer.WithAccounts(SmtpServer.AccountXml("ann@example.com", 2525), SmtpServer.AccountXml("bob@example.com", 2525, "S2")))
         Dim refusals() As String = Nothing
         InOptions(Sub(o)
-                      InDialog(Of SMTPEditor)(Sub(f)
-                                                  UI.Reply()
-                                                  f.tbServer.Text = "" : f.bOK.PerformClick()
-                                                  f.tbServer.Text = "127.0.0.1" : f.tbRREmail.Text = "reply@example" : f.bOK.PerformClick()
-                                                  f.tbRREmail.Text = "" : f.tbEmail.Text = "bob@example.com" : f.bOK.PerformClick()
-                                                  ' A start-up prompt of the main form the harness discards may come in between.
-                                                  refusals = UI.Messages.Where(Function(m) m <> Nosa("create_smtp")).ToArray()
-                                                  ' Its own address is not another account's.
-                                                  f.tbEmail.Text = "ann@example.com" : f.tbDisp.Text = "Ann Stone" : f.bOK.PerformClick()
-                                              End Sub)
+                      UI.OnDialog(Of SMTPEditor)(Sub(f)
+                                                     UI.Reply()
+                                                     f.tbServer.Text = "" : f.bOK.PerformClick()
+                                                     f.tbServer.Text = "127.0.0.1" : f.tbRREmail.Text = "reply@example" : f.bOK.PerformClick()
+                                                     f.tbRREmail.Text = "" : f.tbEmail.Text = "bob@example.com" : f.bOK.PerformClick()
+                                                     refusals = UI.Messages.ToArray()
+                                                     ' Its own address is not another account's.
+                                                     f.tbEmail.Text = "ann@example.com" : f.tbDisp.Text = "Ann Stone" : f.bOK.PerformClick()
+                                                 End Sub)
                       UI.Invoke(o, "Buttons_Click", o.bSAEdit, EventArgs.Empty)
                   End Sub)
         Assert.Equal({Nosa("need_info"), Nosa("invalid_ea"), Nosa("same_ea")}, refusals)

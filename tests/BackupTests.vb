@@ -1,28 +1,6 @@
 Imports System.IO
-Imports System.Reflection
 
 Public Class BackupTests
-    ''' <summary>
-    ''' Picks these folders in the next folder dialogs and clicks OK, as a user does. Mono shows a
-    ''' FolderBrowserDialog in a form of its own internal type (CommonDialog+DialogForm, whose field
-    ''' "owner" is the dialog), which UI.OnDialog cannot name; a timer on the UI thread answers it.
-    ''' </summary>
-    Private Shared Sub PickFolders(ByVal ParamArray folders() As String)
-        Dim left As New Queue(Of String)(folders)
-        Dim answered As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not f.Visible OrElse f.GetType().Name <> "DialogForm" OrElse Not answered.Add(f) Then Continue For
-                                   Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                                   CType(dlg, FolderBrowserDialog).SelectedPath = left.Dequeue()
-                                   If left.Count = 0 Then t.Stop()
-                                   f.AcceptButton.PerformClick()
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     <Fact>
     Public Sub DataIsBackedUpIntoAFolderAndRestoredButNotIntoADriveRoot()
         ' With an account, so that no question to create one comes up in between.
@@ -38,15 +16,15 @@ Public Class BackupTests
                    UI.Reply(MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok)
                    ' "C:\" is a drive root, refused as every selected path of length 3 is. (Mono's dialog gives the
                    ' root of this file system as "/", which that rule lets through.)
-                   PickFolders("C:\", target, target)
-                   UI.OnDialog(Of BackupRestore)(Sub(f) f.BeginInvoke(Sub()
-                                                                          f.bBack.PerformClick()
-                                                                          f.bBack.PerformClick()
-                                                                          File.Delete(Path.Combine(Program.DataFolder, "templates", "Welcome.amsse"))
-                                                                          File.Delete(Path.Combine(Program.DataFolder, "prompts.txt"))
-                                                                          f.bRestore.PerformClick()
-                                                                          f.Close()
-                                                                      End Sub))
+                   UI.Choose("C:\", target, target)
+                   UI.OnDialog(Of BackupRestore)(Sub(f)
+                                                     f.bBack.PerformClick()
+                                                     f.bBack.PerformClick()
+                                                     File.Delete(Path.Combine(Program.DataFolder, "templates", "Welcome.amsse"))
+                                                     File.Delete(Path.Combine(Program.DataFolder, "prompts.txt"))
+                                                     f.bRestore.PerformClick()
+                                                     f.Close()
+                                                 End Sub)
                    UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbBR)
                End Sub)
         Assert.Equal(New String() {Nosa("back_root"), Nosa("backed_up_ok"), Nosa("override"), Nosa("restored_ok")}, UI.Messages.ToArray())

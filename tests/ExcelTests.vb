@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports NPOI.SS.UserModel
 Imports TSSFL.Net.Mail
 
@@ -31,24 +30,6 @@ Public Class ExcelTests
         Return mac.Cast(Of Net.Mail.MailAddress).Select(Function(m) m.DisplayName & "|" & m.Address).ToArray()
     End Function
 
-    ''' <summary>What a user does in the next file dialog: types the file name and clicks its Save button.</summary>
-    Private Shared Sub AnswerFileDialog(ByVal fn As String)
-        Dim t As New Timer With {.Interval = 200}, seen As Boolean = False
-        AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
-                               If f Is Nothing Then
-                                   If seen Then t.Stop()
-                                   Return
-                               End If
-                               seen = True
-                               Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-                               Dim d As Object = f.GetType().GetField("owner", flags).GetValue(f)
-                               CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = fn
-                               CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick()
-                           End Sub
-        t.Start()
-    End Sub
-
     <Fact>
     Public Sub ReadsAColumnOfAddressesAndNamesWithAddressesFromXlsAndXlsx()
         Program.Start()
@@ -75,7 +56,7 @@ Public Class ExcelTests
         Dim err As String = Nothing
         UI.Run(Sub()
                    My.Forms.Main.tbCC.Text = "Ann Lee <ann@x.example>, bob@x.example"
-                   AnswerFileDialog(fn)
+                   UI.Choose(fn)
                    UI.Reply()
                    UI.Invoke(My.Forms.Main, "Buttons_Click", My.Forms.Main.bSaveRecCC, EventArgs.Empty)
                End Sub)

@@ -15,6 +15,8 @@ Public Module UI
     Private ReadOnly _answers As New Queue(Of Object)
     Private ReadOnly _dialogs As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private ReadOnly _handled As New HashSet(Of Form)
+    Private ReadOnly _paths As New Queue(Of String)
+    Private _failed As Exception
 
     ''' <summary>The text of every message box shown, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
@@ -34,6 +36,8 @@ Public Module UI
                       Catch ex As Exception
                           err = ex
                       End Try
+                      If err Is Nothing Then err = _failed
+                      _failed = Nothing
                       done.Set()
                   End Sub)
         If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The UI thread did not finish.")
@@ -64,6 +68,17 @@ Public Module UI
     ''' <summary>What to do with the next dialog of type T when it is shown.</summary>
     Public Sub OnDialog(Of T As Form)(ByVal handler As Action(Of T))
         _dialogs.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) handler(CType(f, T))))
+    End Sub
+
+    ''' <summary>
+    ''' Paths for the next file and folder dialogs (Mono shows them in a form of its own internal
+    ''' type), in order: each is typed or picked there and OK clicked, as a user does.
+    ''' </summary>
+    Public Sub Choose(ByVal ParamArray paths() As String)
+        SyncLock _paths
+            _paths.Clear()
+            For Each p As String In paths : _paths.Enqueue(p) : Next
+        End SyncLock
     End Sub
 
     ''' <summary>Lets the UI thread handle its pending events for a while.</summary>
@@ -104,14 +119,37 @@ Public Module UI
                     f.Controls.OfType(Of TextBox).First().Text = text
                     f.DialogResult = DialogResult.OK
                 End If
+            ElseIf f.GetType().Name = "DialogForm" Then
+                ' Mono's file and folder dialogs: its field "owner" is the FileDialog or FolderBrowserDialog.
+                Dim p As String
+                SyncLock _paths
+                    If _paths.Count = 0 Then Continue For
+                    p = _paths.Dequeue()
+                End SyncLock
+                Handled(f)
+                Dim dialog As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                If TypeOf dialog Is FolderBrowserDialog Then
+                    CType(dialog, FolderBrowserDialog).SelectedPath = p
+                Else
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = p
+                End If
+                f.AcceptButton.PerformClick()
             Else
                 Dim i As Integer = _dialogs.FindIndex(Function(d) d.Key Is f.GetType())
                 If i < 0 OrElse Not f.Modal Then Continue For
                 Handled(f)
                 Dim handler As Action(Of Form) = _dialogs(i).Value
                 _dialogs.RemoveAt(i)
-                ' The steps run after this tick, so dialogs they open are answered too.
-                f.BeginInvoke(New Action(Sub() handler(f)))
+                ' The steps run after this tick, so dialogs they open are answered too. A step that
+                ' fails closes its dialog, and Run throws its exception.
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 handler(f)
+                                             Catch ex As Exception
+                                                 If _failed Is Nothing Then _failed = ex
+                                                 f.Close()
+                                             End Try
+                                         End Sub))
             End If
         Next
     End Sub

@@ -14,11 +14,12 @@ Public Class HelpTests
         Program.WaitForBackJobs()
         UI.Run(Sub()
                    With My.Forms.Main
-                       TemplatesTests.InDialog(Of About)(Sub() TemplatesTests.Click(.tsmiAbout),
-                                                         Sub(f)
-                                                             Assert.Equal(Nosa("free"), f.lLicenseType.Text)
-                                                             Assert.Equal(Nosa("anybody"), f.lCUName.Text)
-                                                         End Sub)
+                       UI.OnDialog(Of About)(Sub(f)
+                                                 Assert.Equal(Nosa("free"), f.lLicenseType.Text)
+                                                 Assert.Equal(Nosa("anybody"), f.lCUName.Text)
+                                                 f.Close()
+                                             End Sub)
+                       TemplatesTests.Click(.tsmiAbout)
                        Dim items As ToolStripItem() = .tsddbHelp.DropDownItems.OfType(Of ToolStripMenuItem).Where(Function(i) i IsNot .tsmiAbout AndAlso i IsNot .tsmiCheckVer).ToArray()
                        For Each item As ToolStripItem In items
                            TemplatesTests.Click(item)

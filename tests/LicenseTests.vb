@@ -1,38 +1,34 @@
 Public Class LicenseTests
-    ''' <summary>
-    ''' Opens License > View/upgrade license and does what act says in it, then closes it. The
-    ''' harness's dialog handler runs in a timer tick, so act runs after it, where message boxes
-    ''' are answered. The form is dropped afterwards, as the harness answers each form once.
-    ''' </summary>
-    Private Sub InDialog(ByVal act As Action(Of ViewUpgradeLicense))
+    ''' <summary>Opens License > View/upgrade license and does what act says in it, then closes it.</summary>
+    Private Sub InLicense(ByVal act As Action(Of ViewUpgradeLicense))
         Program.Start()
         Program.WaitForBackJobs()
-        UI.OnDialog(Of ViewUpgradeLicense)(Sub(f) f.BeginInvoke(Sub()
-                                                                   act(f)
-                                                                   f.Close()
-                                                               End Sub))
-        UI.Run(Sub() UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", My.Forms.Main.tsddbLicense,
-                               New ToolStripItemClickedEventArgs(My.Forms.Main.tsmiLView)))
-        UI.Run(Sub() My.Forms.ViewUpgradeLicense = Nothing)
+        UI.Run(Sub()
+                   UI.OnDialog(Of ViewUpgradeLicense)(Sub(f)
+                                                          act(f)
+                                                          f.Close()
+                                                      End Sub)
+                   UI.Invoke(My.Forms.Main, "tsddb_DropDownItemClicked", My.Forms.Main.tsddbLicense, New ToolStripItemClickedEventArgs(My.Forms.Main.tsmiLView))
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub TheDialogShowsTheFreeVersionAndItsOffer()
         Dim shown As String() = Nothing
-        InDialog(Sub(f) shown = {f.lLicenseType.Text, f.lCUName.Text, f.lOffer.Text, f.lExpire.Visible.ToString})
+        InLicense(Sub(f) shown = {f.lLicenseType.Text, f.lCUName.Text, f.lOffer.Text, f.lExpire.Visible.ToString})
         Assert.Equal({SelfService.Nosa("free"), SelfService.Nosa("anybody"), SelfService.Nosa("offer_f"), "False"}, shown)
     End Sub
 
     <Fact>
     Public Sub AnEmptyKeyAndAKeyTheCheckRefusesLeaveTheFreeVersion()
         Dim messages As New List(Of String)
-        InDialog(Sub(f)
-                     UI.Reply()
-                     f.bUpgrade.PerformClick()
-                     f.tbKey.Text = "ABCD-1234-EFGH"
-                     f.bUpgrade.PerformClick()
-                     messages.AddRange(UI.Messages)
-                 End Sub)
+        InLicense(Sub(f)
+                      UI.Reply()
+                      f.bUpgrade.PerformClick()
+                      f.tbKey.Text = "ABCD-1234-EFGH"
+                      f.bUpgrade.PerformClick()
+                      messages.AddRange(UI.Messages)
+                  End Sub)
         Assert.Equal({SelfService.Nosa("no_key"), SelfService.Nosa("key_invalid")}, messages)
         Assert.Equal("ABCD-1234-EFGH", My.Settings.key)
         Assert.Equal("F", Declarer.licType)

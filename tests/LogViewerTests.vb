@@ -16,12 +16,8 @@ Public Class LogViewerTests
             Dim sends, recipients As String() : Dim pie As Decimal() = Nothing
             UI.Run(Sub()
                        UI.Reply(MsgBoxResult.No)
-                       ' A closed modal form is only hidden and the harness answers a form once: the progress
-                       ' window is made anew before the send and dropped after it, for the tests before and after.
-                       My.Forms.NonOBOProg = Nothing
                        UI.OnDialog(Of NonOBOProg)(Sub(f) SendTests.CloseWhenDone(f))
                        UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbSend)
-                       My.Forms.NonOBOProg = Nothing
 
                        ' F8, then the template chosen in the viewer's filter.
                        UI.OnDialog(Of LogViewer)(Sub(f)

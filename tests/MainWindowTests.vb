@@ -1,22 +1,6 @@
 Imports System.IO
-Imports System.Reflection
 
 Public Class MainWindowTests
-    ''' <summary>Types the path into the next file dialog and presses its Open/Save button, as a user does.</summary>
-    Private Shared Sub AnswerFileDialog(ByVal path As String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
-                               If f Is Nothing Then Exit Sub
-                               t.Stop()
-                               Dim d As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                               Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
-                               CType(field("fileNameComboBox"), ComboBox).Text = path
-                               CType(field("openSaveButton"), Button).PerformClick()
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Shared Sub StartWithAccount(Optional ByVal prompts As String = "")
         Program.Start(Sub(folder)
                           Dim data As String = File.ReadAllText(Path.Combine(folder, "amsse.xml"))
@@ -52,7 +36,7 @@ Public Class MainWindowTests
                        Assert.Equal("Bob Brown <bob@example.com>, Dan Dee <dan@example.com>", .tbTo.Text)
                        ' Save the typed list to a file.
                        UI.Reply(MsgBoxResult.Ok)
-                       AnswerFileDialog(saved)
+                       UI.Choose(saved)
                        .bSaveRec.PerformClick()
                        Assert.Equal(New String() {"Bob Brown" & vbTab & "bob@example.com", "Dan Dee" & vbTab & "dan@example.com"}, File.ReadAllLines(saved))
                        UI.Reply(MsgBoxResult.Yes)
@@ -63,7 +47,7 @@ Public Class MainWindowTests
                        My.Settings.showExample = False
                        .rbFile.Checked = True
                        Assert.True(.lRecFileTo.Visible AndAlso .pUseFileButtons.Visible AndAlso Not .tbTo.Visible)
-                       AnswerFileDialog(recs)
+                       UI.Choose(recs)
                        UI.Invoke(.lRecFileTo, "OnClick", EventArgs.Empty)
                        Assert.Equal(recs, .lRecFileTo.Text)
                        .bClsFileTo.PerformClick()

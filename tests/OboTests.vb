@@ -25,7 +25,6 @@ Public Class OboTests
                                                    f.Close()
                                                End Sub)
                    UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbSend)
-                   My.Forms.OBOProgress = Nothing
                End Sub)
         Return rows
     End Function

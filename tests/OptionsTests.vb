@@ -3,10 +3,12 @@ Imports System.IO
 Public Class OptionsTests
     ''' <summary>Opens Options from the toolbar on the given tab, does there what a user does, and closes it.</summary>
     Private Shared Sub InOptions(ByVal tab As Integer, ByVal work As Action(Of Options))
-        TemplatesTests.InDialog(Of Options)(Sub() TemplatesTests.Click(My.Forms.Main.tsbOpt), Sub(f)
-                                                                      f.tc.SelectedIndex = tab
-                                                                      work(f)
-                                                                  End Sub)
+        UI.OnDialog(Of Options)(Sub(f)
+                                    f.tc.SelectedIndex = tab
+                                    work(f)
+                                    f.Close()
+                                End Sub)
+        TemplatesTests.Click(My.Forms.Main.tsbOpt)
     End Sub
 
     Private Shared Sub Click(ByVal f As Options, ByVal button As Button)
@@ -35,7 +37,7 @@ Public Class OptionsTests
                                     Click(f, f.bSAdd)
                                     Assert.Equal("Long", f.lvSigns.SelectedItems(0).Text)
                                     f.rbFile.Checked = True
-                                    TemplatesTests.ChooseFile(file)
+                                    UI.Choose(file)
                                     Click(f, f.bSOpen)
                                     Click(f, f.bSDefault)
                                     UI.Reply("Formal")

@@ -10,7 +10,7 @@ Public Class PromptsTests
         Dim file As String = Path.Combine(Program.DataFolder, "prompts.txt")
         TemplatesTests.Start(Sub(folder) IO.File.WriteAllText(Path.Combine(folder, "prompts.txt"), "Bob Stone <bob@example.com>" & vbCrLf & "Carol <carol@example.com>" & vbCrLf))
         UI.Run(Sub()
-                   TemplatesTests.InDialog(Of PromptsManager)(Sub() TemplatesTests.Click(My.Forms.Main.tsbPrompts),
+                   UI.OnDialog(Of PromptsManager)(
                        Sub(f)
                            UI.Reply("dave@example", "dave@example.com")
                            Click(f, f.bAdd)
@@ -24,7 +24,9 @@ Public Class PromptsTests
                            UI.Reply(MsgBoxResult.Yes)
                            Click(f, f.bDel)
                            Assert.Equal({"Bob Stone <bob@example.com>", "Dave Hill <dave@example.com>"}, f.lb.Items.Cast(Of String).ToArray())
+                           f.Close()
                        End Sub)
+                   TemplatesTests.Click(My.Forms.Main.tsbPrompts)
                    Assert.Equal("Bob Stone <bob@example.com>" & vbCrLf & "Dave Hill <dave@example.com>" & vbCrLf, IO.File.ReadAllText(file))
                    Assert.Equal({"Bob Stone <bob@example.com>", "Dave Hill <dave@example.com>", ""}, Declarer.prompts)
 

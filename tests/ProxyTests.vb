@@ -23,27 +23,27 @@ Public Class ProxyTests
         Dim added() As Object = Nothing, edited() As Object = Nothing
         AccountsTests.InOptions(Sub(o)
                                     o.tc.SelectedIndex = 1
-                                    AccountsTests.InDialog(Of ProxyEditor)(Sub(f)
-                                                                               added = {f.cbProtocol.Text, f.tbUser.Enabled}
-                                                                               f.tbAddr.Text = "127.0.0.1" : f.tbPort.Text = "1080" : f.cbAuth.Checked = True
-                                                                               f.tbUser.Text = "u1" : f.tbPasswd.Text = "pässwört"
-                                                                               f.bOK.PerformClick()
-                                                                           End Sub)
+                                    UI.OnDialog(Of ProxyEditor)(Sub(f)
+                                                                    added = {f.cbProtocol.Text, f.tbUser.Enabled}
+                                                                    f.tbAddr.Text = "127.0.0.1" : f.tbPort.Text = "1080" : f.cbAuth.Checked = True
+                                                                    f.tbUser.Text = "u1" : f.tbPasswd.Text = "pässwört"
+                                                                    f.bOK.PerformClick()
+                                                                End Sub)
                                     UI.Invoke(o, "Buttons_Click", o.bPSAdd, EventArgs.Empty)
 
                                     ' Edit it into an HTTP proxy: the fields come from the data file.
-                                    AccountsTests.InDialog(Of ProxyEditor)(Sub(f)
-                                                                               edited = {f.tbAddr.Text, f.tbPort.Text, f.cbProtocol.Text, f.cbAuth.Checked, f.tbUser.Text, f.tbPasswd.Text}
-                                                                               f.cbProtocol.SelectedIndex = 1 : f.tbPort.Text = "3128"
-                                                                               f.bOK.PerformClick()
-                                                                           End Sub)
+                                    UI.OnDialog(Of ProxyEditor)(Sub(f)
+                                                                    edited = {f.tbAddr.Text, f.tbPort.Text, f.cbProtocol.Text, f.cbAuth.Checked, f.tbUser.Text, f.tbPasswd.Text}
+                                                                    f.cbProtocol.SelectedIndex = 1 : f.tbPort.Text = "3128"
+                                                                    f.bOK.PerformClick()
+                                                                End Sub)
                                     UI.Invoke(o, "Buttons_Click", o.bPSEdit, EventArgs.Empty)
 
                                     ' Copy it to another port: a new proxy.
-                                    AccountsTests.InDialog(Of ProxyEditor)(Sub(f)
-                                                                               f.tbPort.Text = "8080"
-                                                                               f.bOK.PerformClick()
-                                                                           End Sub)
+                                    UI.OnDialog(Of ProxyEditor)(Sub(f)
+                                                                    f.tbPort.Text = "8080"
+                                                                    f.bOK.PerformClick()
+                                                                End Sub)
                                     UI.Invoke(o, "Buttons_Click", o.bPSCopy, EventArgs.Empty)
                                 End Sub)
         Assert.Equal(New Object() {"Socks5", False}, added)
@@ -64,16 +64,15 @@ Public Class ProxyTests
         Dim refusals() As String = Nothing
         AccountsTests.InOptions(Sub(o)
                                     o.tc.SelectedIndex = 1
-                                    AccountsTests.InDialog(Of ProxyEditor)(Sub(f)
-                                                                               UI.Reply()
-                                                                               f.tbPort.Text = "" : f.bOK.PerformClick()
-                                                                               f.tbPort.Text = "10a80" : f.bOK.PerformClick()
-                                                                               f.tbPort.Text = "3128" : f.bOK.PerformClick()
-                                                                               ' A start-up prompt of the main form the harness discards may come in between.
-                                                                               refusals = UI.Messages.Where(Function(m) m <> Nosa("create_smtp")).ToArray()
-                                                                               ' Its own server, port and user are not another proxy's.
-                                                                               f.tbPort.Text = "1080" : f.cbProtocol.SelectedIndex = 1 : f.bOK.PerformClick()
-                                                                           End Sub)
+                                    UI.OnDialog(Of ProxyEditor)(Sub(f)
+                                                                    UI.Reply()
+                                                                    f.tbPort.Text = "" : f.bOK.PerformClick()
+                                                                    f.tbPort.Text = "10a80" : f.bOK.PerformClick()
+                                                                    f.tbPort.Text = "3128" : f.bOK.PerformClick()
+                                                                    refusals = UI.Messages.ToArray()
+                                                                    ' Its own server, port and user are not another proxy's.
+                                                                    f.tbPort.Text = "1080" : f.cbProtocol.SelectedIndex = 1 : f.bOK.PerformClick()
+                                                                End Sub)
                                     UI.Invoke(o, "Buttons_Click", o.bPSEdit, EventArgs.Empty)
                                 End Sub)
         Assert.Equal({Nosa("need_info"), Nosa("invalid_port"), Nosa("item_exist")}, refusals)
@@ -101,7 +100,7 @@ Public Class ProxyTests
                                .rbRecs.Checked = True : .tbTo.Text = "bob@example.com" : .tbBody.Text = "Hello."
                            End With
                            UI.Reply(MsgBoxResult.No)
-                           AccountsTests.InDialog(Of NonOBOProg)(Sub(f) result = SendTests.CloseWhenDone(f))
+                           UI.OnDialog(Of NonOBOProg)(Sub(f) result = SendTests.CloseWhenDone(f))
                            UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbSend)
                        End Sub)
                 Assert.Equal(Nosa("succ"), result)

@@ -16,20 +16,20 @@ Public Class ScheduleTests
     End Sub
 
     ''' <summary>
-    ''' Clicks Add in the schedule panel and does what act says in the dialog, then closes it; act
-    ''' runs after the harness's timer tick, where message boxes are answered. Returns the
-    ''' messages shown in the dialog.
+    ''' Clicks Add in the schedule panel and does what act says in the dialog, then closes it.
+    ''' Returns the messages shown in the dialog.
     ''' </summary>
-    Private Function InDialog(ByVal act As Action(Of Schedule)) As List(Of String)
+    Private Function InSchedule(ByVal act As Action(Of Schedule)) As List(Of String)
         Dim messages As New List(Of String)
-        UI.OnDialog(Of Schedule)(Sub(f) f.BeginInvoke(Sub()
-                                                          UI.Reply()
-                                                          act(f)
-                                                          messages.AddRange(UI.Messages)
-                                                          f.bClose.PerformClick()
-                                                      End Sub))
-        UI.Run(Sub() UI.Invoke(My.Forms.Main, "Buttons_Click", My.Forms.Main.bAddS, EventArgs.Empty))
-        UI.Run(Sub() My.Forms.Schedule = Nothing)
+        UI.Run(Sub()
+                   UI.OnDialog(Of Schedule)(Sub(f)
+                                                UI.Reply()
+                                                act(f)
+                                                messages.AddRange(UI.Messages)
+                                                f.bClose.PerformClick()
+                                            End Sub)
+                   UI.Invoke(My.Forms.Main, "Buttons_Click", My.Forms.Main.bAddS, EventArgs.Empty)
+               End Sub)
         Return messages
     End Function
 
@@ -43,7 +43,7 @@ Public Class ScheduleTests
     Public Sub EntriesOfEachKindAreListedSavedInTheTemplateAndComeBackWithIt()
         StartWithTemplate()
         Dim spec As Date = Today.AddDays(1).AddHours(12)
-        InDialog(
+        InSchedule(
             Sub(f)
                 f.rbYearly.Checked = True : f.dtpYD.Value = #3/15/2015# : f.dtpYT.Value = Today.AddHours(9.5) : f.bAdd.PerformClick()
                 f.rbMonthly.Checked = True : f.cbMonthly.Text = "05" : f.dtpMT.Value = Today.AddHours(8) : f.bAdd.PerformClick()
@@ -70,7 +70,7 @@ Public Class ScheduleTests
     <Fact>
     Public Sub ATimeInThePastAndADuplicateAreRefused()
         StartWithTemplate()
-        Dim messages As List(Of String) = InDialog(
+        Dim messages As List(Of String) = InSchedule(
             Sub(f)
                 f.rbSpec.Checked = True : f.dtpS.Value = Now.AddHours(-1) : f.bAdd.PerformClick()
                 f.rbDaily.Checked = True : f.dtpD.Value = Today.AddHours(18) : f.bAdd.PerformClick() : f.bAdd.PerformClick()

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ''' <summary>The main window's template jobs: templates, Insert, Find and the Toggle menu.</summary>
 Public Class TemplatesTests
@@ -18,51 +17,13 @@ Public Class TemplatesTests
         UI.Pump(200)
     End Sub
 
-    ''' <summary>Picks a file in the next open-file dialog (Mono's own dialog form) as a user does.</summary>
-    Friend Shared Sub ChooseFile(ByVal file As String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                               If f Is Nothing Then Exit Sub
-                               t.Stop()
-                               Dim dialog As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                               CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = file
-                               CType(f.AcceptButton, Button).PerformClick()
-                           End Sub
-        t.Start()
-    End Sub
-
     ''' <summary>
     ''' Program.Start, without start-up's prompt for a first account, which comes 2 s after a start
-    ''' (also from the last test's window, which nothing disposes) and would take answers and keys.
+    ''' and would take answers and keys.
     ''' </summary>
     Friend Shared Sub Start(Optional ByVal setup As Action(Of String) = Nothing)
-        UI.Run(Sub() My.Forms.Main.tStart.Stop())
         Program.Start(setup)
         UI.Run(Sub() My.Forms.Main.tStart.Stop())
-    End Sub
-
-    ''' <summary>
-    ''' Opens a dialog (open clicks what opens it), does there what a user does, and closes it.
-    ''' A timer of its own does the work: the harness answers the boxes the work shows with its
-    ''' timer, which Mono does not tick again inside its own handler (as in UI.OnDialog).
-    ''' </summary>
-    Friend Shared Sub InDialog(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
-        Dim timer As New Timer With {.Interval = 50}, err As Exception = Nothing
-        AddHandler timer.Tick, Sub()
-                                   Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                                   If f Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   Try
-                                       work(f)
-                                   Catch ex As Exception
-                                       err = ex
-                                   End Try
-                                   f.Close()
-                               End Sub
-        timer.Start()
-        open()
-        If err IsNot Nothing Then Throw err
     End Sub
 
     Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean))
@@ -154,7 +115,7 @@ Public Class TemplatesTests
                        PumpUntil(Function() .tbBody.Text.EndsWith("}"))
                        Assert.Equal("Hi Best regards, Ann{" & Nosa("_first_") & "}", .tbBody.Text)
                        ' Mono loses the Ctrl+V sent while the file dialog closes: the text waits on the clipboard.
-                       ChooseFile(note)
+                       UI.Choose(note)
                        UI.Invoke(My.Forms.Main, "tsmiText_Click", .tsmiText, EventArgs.Empty)
                        Assert.Equal("From a file.", Clipboard.GetText())
                    End With
