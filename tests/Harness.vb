@@ -212,6 +212,11 @@ Public Module Program
                    _main = My.Forms.Main
                    _main.Show()
                    UI.Pump(500)
+                   ' The step start-up's timer takes 2 s later (the question to add a first account,
+                   ' cancelled), taken here so that it comes at the same point in every test.
+                   _main.tStart.Stop()
+                   UI.Reply()
+                   UI.Invoke(_main, "tPos_Tick", _main, EventArgs.Empty)
                End Sub)
     End Sub
 

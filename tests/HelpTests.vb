@@ -10,7 +10,7 @@ Public Class HelpTests
         File.WriteAllText(Path.Combine(bin, "explorer"), "#!/bin/sh" & vbLf & "echo ""$*"" >> " & opened & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(bin, "explorer")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
-        TemplatesTests.Start()
+        Program.Start()
         Program.WaitForBackJobs()
         UI.Run(Sub()
                    With My.Forms.Main

@@ -24,7 +24,7 @@ Public Class OptionsTests
     <Fact>
     Public Sub SignaturesAreAddedRenamedMadeDefaultAndDeletedAndANewTemplateGetsTheDefault()
         Dim file As String = Path.Combine(Program.Home, "formal.txt")
-        TemplatesTests.Start(Sub(folder)
+        Program.Start(Sub(folder)
                                  Dim data As String = IO.File.ReadAllText(Path.Combine(folder, "amsse.xml"))
                                  IO.File.WriteAllText(Path.Combine(folder, "amsse.xml"), data.Replace("<Signs />", "<Signs><S1 name=""Short"" type=""T"" content=""Ann"" /></Signs>"))
                                  IO.File.WriteAllText(file, "Yours faithfully, Ann Lee")
@@ -66,7 +66,7 @@ Public Class OptionsTests
 
     <Fact>
     Public Sub PreferencesAreSavedOnlyWithAValidCopyAddressOtherThanTheDefaultAccountAndRestored()
-        TemplatesTests.Start(SmtpServer.WithAccounts(SmtpServer.AccountXml("ann@example.com", 25)))
+        Program.Start(SmtpServer.WithAccounts(SmtpServer.AccountXml("ann@example.com", 25)))
         UI.Run(Sub()
                    My.Settings.defSMTP = "ann@example.com"
                    InOptions(3, Sub(f)

@@ -8,7 +8,7 @@ Public Class PromptsTests
     <Fact>
     Public Sub PromptsAreAddedEditedFoundAndDeletedInTheFileAndTheAutoCompleteList()
         Dim file As String = Path.Combine(Program.DataFolder, "prompts.txt")
-        TemplatesTests.Start(Sub(folder) IO.File.WriteAllText(Path.Combine(folder, "prompts.txt"), "Bob Stone <bob@example.com>" & vbCrLf & "Carol <carol@example.com>" & vbCrLf))
+        Program.Start(Sub(folder) IO.File.WriteAllText(Path.Combine(folder, "prompts.txt"), "Bob Stone <bob@example.com>" & vbCrLf & "Carol <carol@example.com>" & vbCrLf))
         UI.Run(Sub()
                    UI.OnDialog(Of PromptsManager)(
                        Sub(f)

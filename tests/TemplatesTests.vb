@@ -17,15 +17,6 @@ Public Class TemplatesTests
         UI.Pump(200)
     End Sub
 
-    ''' <summary>
-    ''' Program.Start, without start-up's prompt for a first account, which comes 2 s after a start
-    ''' and would take answers and keys.
-    ''' </summary>
-    Friend Shared Sub Start(Optional ByVal setup As Action(Of String) = Nothing)
-        Program.Start(setup)
-        UI.Run(Sub() My.Forms.Main.tStart.Stop())
-    End Sub
-
     Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean))
         For i As Integer = 1 To 40
             If done() Then Exit Sub
@@ -53,7 +44,7 @@ Public Class TemplatesTests
 
     <Fact>
     Public Sub TemplatesAreSavedSwitchedRenamedAndDeleted()
-        Start()
+        Program.Start()
         UI.Run(Sub()
                    With My.Forms.Main
                        .tbSubject.Text = "Spring news"
@@ -124,7 +115,7 @@ Public Class TemplatesTests
 
     <Fact>
     Public Sub FindSelectsEachMatchInThePlainBody()
-        Start()
+        Program.Start()
         UI.Run(Sub()
                    With My.Forms.Main
                        .tbBody.Text = "one two one two"
@@ -141,7 +132,7 @@ Public Class TemplatesTests
 
     <Fact>
     Public Sub TogglingAPaneHidesItAndTogglingAgainBringsItBack()
-        Start()
+        Program.Start()
         UI.Run(Sub()
                    With My.Forms.Main
                        Dim layout As Func(Of Integer()) = Function() {.scLeft.SplitterDistance, .scLeft.Panel2.Height, .scRight.SplitterDistance, .scRight.Panel2.Width, .scMain.SplitterDistance, .scMain.Panel2.Width}
