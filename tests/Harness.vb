@@ -90,6 +90,14 @@ Public Module UI
         Loop While DateTime.Now < until
     End Sub
 
+    ''' <summary>Lets the UI thread handle its events until done is true, for a minute at most.</summary>
+    Public Sub PumpUntil(ByVal done As Func(Of Boolean))
+        Dim until As DateTime = DateTime.Now.AddSeconds(60)
+        While Not done() AndAlso DateTime.Now < until
+            Application.DoEvents() : Thread.Sleep(20)
+        End While
+    End Sub
+
     Private Function NextAnswer(Of T)(ByVal fallback As T) As T
         SyncLock _answers
             If _answers.Count > 0 AndAlso TypeOf _answers.Peek() Is T Then Return CType(_answers.Dequeue(), T)

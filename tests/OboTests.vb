@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Threading
 
 Public Class OboTests
     ''' <summary>
@@ -20,7 +19,7 @@ Public Class OboTests
                    UI.Reply(MsgBoxResult.No)
                    UI.OnDialog(Of OBOProgress)(Sub(f)
                                                    If during IsNot Nothing Then during(f)
-                                                   WaitFor(Function() f.lStatus.Text.StartsWith(Nosa("finished2")))
+                                                   UI.PumpUntil(Function() f.lStatus.Text.StartsWith(Nosa("finished2")))
                                                    rows = f.tlv.Items.Cast(Of ListViewItem).Select(Function(l) l.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray()).ToArray()
                                                    f.Close()
                                                End Sub)
@@ -28,13 +27,6 @@ Public Class OboTests
                End Sub)
         Return rows
     End Function
-
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim until As DateTime = DateTime.Now.AddSeconds(60)
-        While Not done() AndAlso DateTime.Now < until
-            Application.DoEvents() : Thread.Sleep(20)
-        End While
-    End Sub
 
     ' The day's send log followed by the free version's count (data.db).
     Private Shared Function LogAndCount() As String
@@ -86,7 +78,7 @@ Public Class OboTests
             My.Settings.maxThreads = 1 : My.Settings.oboInterval = 2
             ' The server stops in the wait after the first message.
             rows = SendOneByOne("bob@example.com, carol@example.com", Sub(f)
-                                                                          WaitFor(Function() f.tlv.Items(0).SubItems(6).Text <> "")
+                                                                          UI.PumpUntil(Function() f.tlv.Items(0).SubItems(6).Text <> "")
                                                                           server.Dispose()
                                                                       End Sub)
             Assert.Equal(Nosa("succ"), rows(0)(6))
@@ -103,7 +95,7 @@ Public Class OboTests
             Program.WaitForBackJobs()
             My.Settings.maxThreads = 1 : My.Settings.oboInterval = 2
             Dim rows = SendOneByOne("bob@example.com, carol@example.com", Sub(f)
-                                                                              WaitFor(Function() f.tlv.Items(0).SubItems(6).Text <> "")
+                                                                              UI.PumpUntil(Function() f.tlv.Items(0).SubItems(6).Text <> "")
                                                                               f.bCancel.PerformClick()
                                                                           End Sub)
             Assert.Equal(New String() {Nosa("succ"), Nosa("cancelled"), Nosa("cancelled")}, rows.Select(Function(r) r(6)).ToArray())

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Threading
 
 Public Class SendTests
     ''' <summary>Fills the main window as a user does before a send.</summary>
@@ -16,10 +15,7 @@ Public Class SendTests
 
     ''' <summary>Waits in the progress window until the send has a result, then closes it.</summary>
     Friend Shared Function CloseWhenDone(ByVal f As NonOBOProg) As String
-        Dim until As DateTime = DateTime.Now.AddSeconds(60)
-        While f.tlv.Items("result").SubItems(2).Text = "-" AndAlso DateTime.Now < until
-            Application.DoEvents() : Thread.Sleep(20)
-        End While
+        UI.PumpUntil(Function() f.tlv.Items("result").SubItems(2).Text <> "-")
         Dim result As String = f.tlv.Items("result").SubItems(2).Text
         f.Close()
         Return result

@@ -17,13 +17,6 @@ Public Class TemplatesTests
         UI.Pump(200)
     End Sub
 
-    Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean))
-        For i As Integer = 1 To 40
-            If done() Then Exit Sub
-            UI.Pump(50)
-        Next
-    End Sub
-
     ''' <summary>Clicks a toolbar button or an item of a toolbar menu.</summary>
     Friend Shared Sub Click(ByVal item As ToolStripItem)
         If TypeOf item.OwnerItem Is ToolStripDropDownButton Then
@@ -101,9 +94,9 @@ Public Class TemplatesTests
                        .tbBody.Text = "Hi "
                        .tbBody.Focus() : .tbBody.SelectionStart = 3
                        UI.Invoke(My.Forms.Main, "tsmiSign_DropDownItemClicked", .tsmiSign, New ToolStripItemClickedEventArgs(.tsmiSign.DropDownItems(0)))
-                       PumpUntil(Function() .tbBody.Text.Length > 3)
+                       UI.PumpUntil(Function() .tbBody.Text.Length > 3)
                        UI.Invoke(My.Forms.Main, "Macros_DropDownItemClicked", .tsmiRec, New ToolStripItemClickedEventArgs(.tsmiRec.DropDownItems(0)))
-                       PumpUntil(Function() .tbBody.Text.EndsWith("}"))
+                       UI.PumpUntil(Function() .tbBody.Text.EndsWith("}"))
                        Assert.Equal("Hi Best regards, Ann{" & Nosa("_first_") & "}", .tbBody.Text)
                        ' Mono loses the Ctrl+V sent while the file dialog closes: the text waits on the clipboard.
                        UI.Choose(note)
