@@ -1149,6 +1149,8 @@ Finish:
                 End If
             End If
             xd.Save(dataFile)
+            ' The filled macros now show in Insert > Macro > My information.
+            LoadMacrosMenu("Main")
         Catch ex As Exception
             MsgBox(Nosa("inter_err") & ex.Message & vbNewLine & _
                    Nosa("check_data") & dataFile, _

@@ -41,7 +41,7 @@ Public Class MacrosTests
                            before = m.tlv.Items.Count
                            UI.Reply(MsgBoxResult.Yes, MsgBoxResult.Yes)
                            Pick(m, "Boss") : m.bDel.PerformClick()
-                           Pick(m, Nosa("_my_full_")) : m.bDel.PerformClick()
+                           Pick(m, Nosa("_first_")) : m.bDel.PerformClick()
                            after = m.tlv.Items.Count
                            m.bClose.PerformClick()
                        End Sub)
@@ -53,7 +53,7 @@ Public Class MacrosTests
         Assert.Equal("Ann", DataService.QueryMacro("_my_first_").Attributes("text").Value)
         Assert.Equal(before - 1, after)
         Assert.Null(DataService.QueryMacro("Boss"))
-        Assert.NotNull(DataService.QueryMacro("_my_full_"))
+        Assert.NotNull(DataService.QueryMacro("_first_"))
         Assert.Contains("name=""City"" text=""Paris"" category=""M""", File.ReadAllText(Path.Combine(Program.DataFolder, "amsse.xml")))
         Assert.Contains("From {City}", File.ReadAllText(temp))
         Assert.Contains("In {City}", File.ReadAllText(temp))

@@ -31,6 +31,9 @@ Public Class SendTests
             Dim result As String = Nothing
             UI.Run(Sub()
                        Compose("Quarterly report", "Bob Stone <bob@example.com>, carol@example.com")
+                       ' A "my information" macro, as adding the first account fills it in.
+                       DataService.QueryMacro("_my_full_").Attributes("text").Value = "Ann Lee"
+                       My.Forms.Main.tbBody.Text &= " {" & Nosa("_my_full_") & "}"
                        UI.Invoke(My.Forms.Main, "AttachFiles", New Object() {New String() {attachment}})
                        UI.Reply(MsgBoxResult.No)
                        UI.OnDialog(Of NonOBOProg)(Sub(f) result = CloseWhenDone(f))
@@ -46,7 +49,7 @@ Public Class SendTests
             Assert.Equal("dave@example.com", m.Cc.Mailboxes.Single().Address)
             Assert.Empty(m.Bcc)
             Assert.Contains("erin@example.com", m.Headers("X-RcptTo"))
-            Assert.Contains("Numbers attached.", m.TextBody)
+            Assert.Contains("Numbers attached. Ann Lee", m.TextBody)
             Assert.Contains(Nosa("self_se_p"), m.TextBody)
             Assert.Equal("report.txt", m.Attachments.Single().ContentDisposition.FileName)
 
