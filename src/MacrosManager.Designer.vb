@@ -54,7 +54,7 @@ Partial Class MacrosManager
         '
         'chText
         '
-        Me.chText.Tag = "text"
+        Me.chText.Tag = "mac_text"
         Me.chText.Text = "Text"
         Me.chText.Width = 220
         '

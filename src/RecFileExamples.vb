@@ -5,7 +5,7 @@ Public Class RecFileExamples
     Private Sub bExample_Click(sender As Object, e As EventArgs) Handles bExample.Click
         ' Errors are swallowed unless the start path ends in "Debug".
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Shell("explorer " & startPath & "\examples", AppWinStyle.NormalFocus)
+        Shell("explorer """ & startPath & "\examples""", AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub cbImport_CheckedChanged(sender As Object, e As EventArgs) Handles cbImport.CheckedChanged

@@ -80,7 +80,7 @@ Public Class SMTPEditor
 
         Dim xn As XmlNode = QuerySMTP(tbEmail.Text.Trim)
         If xn IsNot Nothing AndAlso xn IsNot _node Then
-            MsgBox(Nosa("same_ea"), MsgBoxStyle.Information)
+            MsgBox(Nosa("item_exist"), MsgBoxStyle.Information)
             tbEmail.Select()
             Return False
         End If

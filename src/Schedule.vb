@@ -178,9 +178,9 @@ Public Class Schedule
                 End If
                 '================================== 若列表中已存在该计划则退出 ==================================
                 For Each item As ListViewItem In Main.tlvSche.Items
-                    ' A duplicate needs both the description and the second column's text to
-                    ' match; the resend setting is not compared.
-                    If item.Text = description AndAlso item.SubItems(1).Text = value Then
+                    ' A duplicate needs both the description and the raw value that the second
+                    ' column keeps in its Tag to match; the resend setting is not compared.
+                    If item.Text = description AndAlso CStr(item.SubItems(1).Tag) = value Then
                         MsgBox(Nosa("item_exist"), MsgBoxStyle.Information)
                         Return
                     End If

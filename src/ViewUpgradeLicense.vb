@@ -46,17 +46,18 @@ Public Class ViewUpgradeLicense
             tbKey.Select()
             Exit Sub
         End If
+        ' The same check as start-up's, into locals: a refused key (the free version) changes
+        ' neither the saved key nor the licence globals.
+        Dim company, user, email, expire, sv As String, keyType As String = "F"
+        TSSFL.Utility.General.VerifyKey(tbKey.Text.Trim, "AMSSE", company, user, email, keyType, expire, sv)
+        If keyType = "F" Then
+            MsgBox(Nosa("key_invalid"), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         My.Settings.key = tbKey.Text.Trim
         My.Settings.Save()
-        ' The same check as start-up's: the key sets the licence globals, the free version when
-        ' it is refused.
-        Dim sv As String = String.Empty
-        TSSFL.Utility.General.VerifyKey(My.Settings.key, "AMSSE", licCompany, licUser, licEmail, licType, licExpire, sv)
-        If licType = "F" Then
-            MsgBox(Nosa("key_invalid"), MsgBoxStyle.Exclamation)
-        Else
-            MsgBox(Nosa("key_ok"), MsgBoxStyle.Information)
-        End If
+        licCompany = company : licUser = user : licEmail = email : licType = keyType : licExpire = expire
+        MsgBox(Nosa("key_ok"), MsgBoxStyle.Information)
         LoadLicense()
     End Sub
 

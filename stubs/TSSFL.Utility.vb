@@ -23,11 +23,17 @@ Namespace TSSFL.Utility
     End Module
 
     Public Class TFile
-        ''' <summary>Opens a file, folder or program with the desktop's opener.</summary>
+        ''' <summary>
+        ''' Opens a file or folder as the Windows shell does, through the Explorer stand-in
+        ''' (stubs/bin/explorer) with / separators, or starts a program given by name alone ("wab").
+        ''' </summary>
         Public Shared Sub ExecFileFolder(ByVal path As String, Optional ByVal style As AppWinStyle = AppWinStyle.NormalFocus)
             Console.WriteLine("open " & path)
             Try
-                Process.Start(New ProcessStartInfo(path) With {.UseShellExecute = True})
+                Dim isPath As Boolean = path.Contains("\") OrElse path.Contains("/")
+                Dim info As ProcessStartInfo = If(isPath, New ProcessStartInfo("explorer", """" & path.Replace("\", "/") & """"), New ProcessStartInfo(path))
+                info.UseShellExecute = False
+                Process.Start(info)
             Catch ex As Exception
                 Console.WriteLine(ex.Message)
             End Try

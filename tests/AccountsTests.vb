@@ -76,7 +76,7 @@ Public Class AccountsTests
                                                  End Sub)
                       UI.Invoke(o, "Buttons_Click", o.bSAEdit, EventArgs.Empty)
                   End Sub)
-        Assert.Equal({Nosa("need_info"), Nosa("invalid_ea"), Nosa("same_ea")}, refusals)
+        Assert.Equal({Nosa("need_info"), Nosa("invalid_ea"), Nosa("item_exist")}, refusals)
         Assert.Equal("Ann Stone", Account("ann@example.com").GetAttribute("dname"))
     End Sub
 End Class

@@ -30,7 +30,7 @@ Public Class LicenseTests
                       messages.AddRange(UI.Messages)
                   End Sub)
         Assert.Equal({SelfService.Nosa("no_key"), SelfService.Nosa("key_invalid")}, messages)
-        Assert.Equal("ABCD-1234-EFGH", My.Settings.key)
+        Assert.Equal("", My.Settings.key)
         Assert.Equal("F", Declarer.licType)
     End Sub
 End Class

@@ -74,10 +74,12 @@ Public Class ScheduleTests
             Sub(f)
                 f.rbSpec.Checked = True : f.dtpS.Value = Now.AddHours(-1) : f.bAdd.PerformClick()
                 f.rbDaily.Checked = True : f.dtpD.Value = Today.AddHours(18) : f.bAdd.PerformClick() : f.bAdd.PerformClick()
+                ' A kind whose shown text differs from its raw value.
+                f.rbWeekly.Checked = True : f.cbWeekday.SelectedIndex = 1 : f.dtpW.Value = Today.AddHours(10) : f.bAdd.PerformClick() : f.bAdd.PerformClick()
             End Sub)
         Assert.Contains(SelfService.Nosa("past_time"), messages)
-        Assert.Contains(SelfService.Nosa("item_exist"), messages)
-        Assert.Single(ScheduleList())
+        Assert.Equal(2, messages.Where(Function(m) m = SelfService.Nosa("item_exist")).Count())
+        Assert.Equal(2, ScheduleList().Length)
     End Sub
 
     <Fact>
