@@ -49,8 +49,9 @@ Partial Public Class Main
         InitInter()
         CreateTemplate()
         LoadTemps()
-        ' The queue loads on its own thread, so Load returns without waiting for it.
-        Dim t As New Thread(AddressOf LoadQueue)
+        ' The queue loads on its own thread, so Load returns without waiting for it. The thread
+        ' is a background one, so its 16-second sleep does not keep the closed program running.
+        Dim t As New Thread(AddressOf LoadQueue) With {.IsBackground = True}
         t.Start()
         Application.DoEvents()
     End Sub

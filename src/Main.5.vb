@@ -380,6 +380,8 @@ jmpSign:
             Clipboard.SetText(strText)
         End If
 
+        ' The window is made active again after the file dialog, so the keys reach it.
+        Me.Activate() : Application.DoEvents()
         If rbPlain.Checked Then tbBody.Select() Else wbDesign.Select()
 
         SendKeys.Send("^v")

@@ -805,10 +805,12 @@ exit_sub:
         My.Settings.useProxy = cbProxy.Checked : My.Settings.addSign = cbSign.Checked
         My.Settings.defFont = cbFontName.Text : My.Settings.defSize = cbSize.Text
         My.Settings.defMailType = IIf(rbPlain.Checked = True, "P", "R").ToString
-        My.Settings.oboInterval = CInt(nudSendInterval.Value) : My.Settings.maxThreads = CInt(nudThreads.Value)
+        ' The number boxes are read from the text they show: Mono may not yet have taken a typed
+        ' number into .Value.
+        My.Settings.oboInterval = CInt(nudSendInterval.Text) : My.Settings.maxThreads = CInt(nudThreads.Text)
         My.Settings.getCopy = cbGetCopy.Checked : My.Settings.startPos = IIf(rbMax.Checked = True, "M", "T").ToString
-        My.Settings.resendInterval = CInt(nudReInter.Value) : My.Settings.resendTimes = CInt(nudTimes.Value)
-        My.Settings.failedInterval = CInt(nudFailedInter.Value) : My.Settings.failedTimes = CInt(nudFailedTimes.Value)
+        My.Settings.resendInterval = CInt(nudReInter.Text) : My.Settings.resendTimes = CInt(nudTimes.Text)
+        My.Settings.failedInterval = CInt(nudFailedInter.Text) : My.Settings.failedTimes = CInt(nudFailedTimes.Text)
         My.Settings.emptyFolder = cbEmpty.Checked : My.Settings.showExample = cbExamples.Checked
         If cbGetCopy.Checked = True Then My.Settings.copyEmail = tbGetCopy.Text.Trim
         My.Settings.Save()

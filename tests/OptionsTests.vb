@@ -72,6 +72,8 @@ Public Class OptionsTests
                    InOptions(3, Sub(f)
                                     f.rbRich.Checked = True
                                     f.nudThreads.Value = 7
+                                    ' A number typed into the box, not set with its arrows.
+                                    f.nudSendInterval.Controls.OfType(Of TextBox).Single().Text = "5"
                                     f.cbGetCopy.Checked = True
                                     For Each c As String() In {({"boss@example", "invalid_ea"}), ({"ANN@example.com", "same_ea"}), ({"boss@example.com", "save_succ"})}
                                         f.tbGetCopy.Text = c(0)
@@ -80,7 +82,7 @@ Public Class OptionsTests
                                         Assert.Equal({Nosa(c(1))}, UI.Messages.ToArray())
                                     Next
                                 End Sub)
-                   Assert.Equal({"R", "7", "True", "boss@example.com"}, {My.Settings.defMailType, CStr(My.Settings.maxThreads), CStr(My.Settings.getCopy), My.Settings.copyEmail})
+                   Assert.Equal({"R", "7", "5", "True", "boss@example.com"}, {My.Settings.defMailType, CStr(My.Settings.maxThreads), CStr(My.Settings.oboInterval), CStr(My.Settings.getCopy), My.Settings.copyEmail})
 
                    InOptions(3, Sub(f)
                                     UI.Reply(MsgBoxResult.Yes)

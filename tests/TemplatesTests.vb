@@ -98,7 +98,8 @@ Public Class TemplatesTests
                        UI.Invoke(My.Forms.Main, "Macros_DropDownItemClicked", .tsmiRec, New ToolStripItemClickedEventArgs(.tsmiRec.DropDownItems(0)))
                        UI.PumpUntil(Function() .tbBody.Text.EndsWith("}"))
                        Assert.Equal("Hi Best regards, Ann{" & Nosa("_first_") & "}", .tbBody.Text)
-                       ' Mono loses the Ctrl+V sent while the file dialog closes: the text waits on the clipboard.
+                       ' With no window manager, as here, no window is active again after the file dialog, and
+                       ' the Ctrl+V goes nowhere: the text waits on the clipboard.
                        UI.Choose(note)
                        UI.Invoke(My.Forms.Main, "tsmiText_Click", .tsmiText, EventArgs.Empty)
                        Assert.Equal("From a file.", Clipboard.GetText())
