@@ -3,32 +3,33 @@ Imports System.Reflection
 Imports System.Xml
 
 Public Class LangTests
-    Private Shared Function EnglishText(ByVal key As String) As String
+    Private Shared Function LangFile(ByVal code As String) As XmlElement
         Dim xd As New XmlDocument()
-        xd.Load(Path.Combine(Program.AppFolder, "langs", "en.xml"))
-        Return xd("LANG_TEXT")(key).GetAttribute("text")
+        xd.Load(Path.Combine(Program.AppFolder, "langs", code & ".xml"))
+        Return xd("LANG_TEXT")
     End Function
 
     <Fact>
-    Public Sub StartUpLoadsEnglishAndTheLanguageMenuReloadsIt()
+    Public Sub StartUpLoadsEnglishAndTheLanguageMenuSwitchesToAnotherAndBack()
         Program.Start()
         UI.Run(Sub()
                    With My.Forms.Main
-                       Assert.Equal(EnglishText("send"), SelfService.Nosa("send"))
-                       Assert.NotEqual("send", SelfService.Nosa("send"))
-                       ' Another language whose texts are not loaded: Nosa gives the keys back.
-                       My.Settings.lang = "de"
-                       Declarer.xeL = Nothing
-                       UI.Invoke(My.Forms.Main, "LoadLangText")
-                       Assert.Equal("send", .tsbSend.Text)
-                       Dim english As ToolStripItem = .tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "English")
-                       UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(english))
-                       Assert.Equal("en", My.Settings.lang)
-                       Assert.Equal(EnglishText("send"), SelfService.Nosa("send"))
-                       Assert.Equal(EnglishText("send"), .tsbSend.Text)
-                       Assert.True(CType(.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "English"), ToolStripMenuItem).Checked)
+                       Assert.Equal(LangFile("en")("send").GetAttribute("text"), SelfService.Nosa("send"))
+                       For Each lang As String() In {({"Deutsch", "de"}), ({"English", "en"})}
+                           Dim item As ToolStripItem = .tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = lang(0))
+                           UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(item))
+                           Assert.Equal(lang(1), My.Settings.lang)
+                           Assert.Equal(LangFile(lang(1))("send").GetAttribute("text"), .tsbSend.Text)
+                           Assert.True(CType(.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = lang(0)), ToolStripMenuItem).Checked)
+                       Next
                    End With
                End Sub)
+        Assert.NotEqual(LangFile("en")("send").GetAttribute("text"), LangFile("de")("send").GetAttribute("text"))
+        ' Every language of the menu has a file with exactly the keys of the English one.
+        Dim keys = Function(code As String) LangFile(code).ChildNodes.OfType(Of XmlElement).Select(Function(x) x.Name).ToArray()
+        For Each code As String In {"de", "es", "fr", "tr", "pt_br", "sc", "tc", "ja", "ko"}
+            Assert.Equal(keys("en"), keys(code))
+        Next
     End Sub
 
     <Fact>
