@@ -41,20 +41,20 @@ Partial Public Class Main
                 Case "tsmiSche"
                     ' A distance equal to the full height collapses Panel2. Panel2 is restored
                     ' when the height the splitter leaves it has dropped below 2 (Mono leaves 1
-                    ' pixel, and does not always update Panel2's own size).
-                    scLeft.SplitterDistance = If(scLeft.Height - scLeft.SplitterDistance - scLeft.SplitterWidth < 2, _left, scLeft.Height)
+                    ' pixel).
+                    scLeft.SplitterDistance = If(Panel2Size(scLeft) < 2, _left, scLeft.Height)
 
                 Case "tsmiHeader"
                     scRight.SplitterDistance = If(scRight.SplitterDistance > 0, 0, _right)
 
                 Case "tsmiContent"
-                    scRight.SplitterDistance = If(scRight.Width - scRight.SplitterDistance - scRight.SplitterWidth < 2, _right, scRight.Width)
+                    scRight.SplitterDistance = If(Panel2Size(scRight) < 2, _right, scRight.Width)
 
                 Case "tsmiLeft"
                     scMain.SplitterDistance = If(scMain.SplitterDistance > 0, 0, _main)
 
                 Case "tsmiRight"
-                    scMain.SplitterDistance = If(scMain.Width - scMain.SplitterDistance - scMain.SplitterWidth < 2, _main, scMain.Width)
+                    scMain.SplitterDistance = If(Panel2Size(scMain) < 2, _main, scMain.Width)
 
                 Case "tsmiSave"
                     ' If SaveTemplate fails outside Debug, Resume Next still reaches the reset, so
@@ -383,10 +383,18 @@ Partial Public Class Main
 
         ' A distance is remembered only while both panels are showing, so the collapse toggles
         ' above always restore a layout with both panels visible.
-        If scLeft.SplitterDistance > 0 AndAlso scLeft.Height - scLeft.SplitterDistance - scLeft.SplitterWidth > 1 Then _left = scLeft.SplitterDistance
-        If scRight.SplitterDistance > 0 AndAlso scRight.Width - scRight.SplitterDistance - scRight.SplitterWidth > 1 Then _right = scRight.SplitterDistance
-        If scMain.SplitterDistance > 0 AndAlso scMain.Width - scMain.SplitterDistance - scMain.SplitterWidth > 1 Then _main = scMain.SplitterDistance
+        If scLeft.SplitterDistance > 0 AndAlso Panel2Size(scLeft) > 1 Then _left = scLeft.SplitterDistance
+        If scRight.SplitterDistance > 0 AndAlso Panel2Size(scRight) > 1 Then _right = scRight.SplitterDistance
+        If scMain.SplitterDistance > 0 AndAlso Panel2Size(scMain) > 1 Then _main = scMain.SplitterDistance
     End Sub
+
+    ''' <summary>
+    ''' The height or width the splitter leaves Panel2, worked out from the splitter: Mono does not
+    ''' always update Panel2's own size.
+    ''' </summary>
+    Private Function Panel2Size(ByVal sc As SplitContainer) As Integer
+        Return If(sc.Orientation = Orientation.Horizontal, sc.Height, sc.Width) - sc.SplitterDistance - sc.SplitterWidth
+    End Function
 
     Private Sub ToneInterface()
         If Not startPath Like "*Debug" Then On Error Resume Next
