@@ -993,9 +993,11 @@ Module DataService
 
                     xe.AppendChild(xd.CreateElement("Subject")).InnerText = .tbSubject.Text.Trim
 
+                    ' A label that shows only the "sel_rec" text is saved empty, so the template loads with
+                    ' the placeholder of the language it is opened in.
                     If .rbFile.Checked Then
                         xe.AppendChild(xd.CreateElement("UseRecFileTo")).InnerText = "Y"
-                        xe.AppendChild(xd.CreateElement("To")).InnerText = .lRecFileTo.Text
+                        xe.AppendChild(xd.CreateElement("To")).InnerText = IIf(.lRecFileTo.Text = Nosa("sel_rec"), "", .lRecFileTo.Text)
                     Else
                         xe.AppendChild(xd.CreateElement("UseRecFileTo")).InnerText = "N"
                         xe.AppendChild(xd.CreateElement("To")).InnerText = .tbTo.Text.Trim
@@ -1003,7 +1005,7 @@ Module DataService
 
                     If .rbFileCC.Checked Then
                         xe.AppendChild(xd.CreateElement("UseRecFileCC")).InnerText = "Y"
-                        xe.AppendChild(xd.CreateElement("CC")).InnerText = .lRecFileCC.Text
+                        xe.AppendChild(xd.CreateElement("CC")).InnerText = IIf(.lRecFileCC.Text = Nosa("sel_rec"), "", .lRecFileCC.Text)
                     Else
                         xe.AppendChild(xd.CreateElement("UseRecFileCC")).InnerText = "N"
                         xe.AppendChild(xd.CreateElement("CC")).InnerText = .tbCC.Text.Trim
@@ -1011,7 +1013,7 @@ Module DataService
 
                     If .rbFileBCC.Checked Then
                         xe.AppendChild(xd.CreateElement("UseRecFileBCC")).InnerText = "Y"
-                        xe.AppendChild(xd.CreateElement("BCC")).InnerText = .lRecFileBCC.Text
+                        xe.AppendChild(xd.CreateElement("BCC")).InnerText = IIf(.lRecFileBCC.Text = Nosa("sel_rec"), "", .lRecFileBCC.Text)
                     Else
                         xe.AppendChild(xd.CreateElement("UseRecFileBCC")).InnerText = "N"
                         xe.AppendChild(xd.CreateElement("BCC")).InnerText = .tbBCC.Text.Trim

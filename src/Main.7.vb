@@ -365,9 +365,12 @@ l:
         End Select
         My.Settings.Save()
         If oldLang <> My.Settings.lang Then
+            ' A message with no template file yet keeps the unsaved caption, in the new language.
+            Dim unsaved As Boolean = Me.Text = "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t")
             ' The code maps to a file name, for example "ja" loads startPath\langs\ja.xml.
             xdL.Load(startPath & "\langs\" & My.Settings.lang & ".xml")
             xeL = xdL("LANG_TEXT")
+            If unsaved Then Me.Text = "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t")
             ' LoadLangText rebuilds the language menu, which moves the check mark to the new
             ' language.
             LoadLangText()

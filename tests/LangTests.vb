@@ -21,7 +21,17 @@ Public Class LangTests
                            Assert.Equal(lang(1), My.Settings.lang)
                            Assert.Equal(LangFile(lang(1))("send").GetAttribute("text"), .tsbSend.Text)
                            Assert.True(CType(.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = lang(0)), ToolStripMenuItem).Checked)
+                           ' A message with no template file yet is captioned unsaved in the new language.
+                           Assert.EndsWith(" - " & LangFile(lang(1))("unsaved_t").GetAttribute("text"), .Text)
                        Next
+                       ' CC and BCC on "Use recipients file" with no file chosen are saved empty, so after a
+                       ' switch the template shows that language's placeholder and Send skips them.
+                       .tbSubject.Text = "Hello"
+                       UI.Reply("Hello")
+                       TemplatesTests.Click(.tsmiSave)
+                       UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Deutsch")))
+                       Assert.EndsWith(" - Hello", .Text)
+                       Assert.Equal({LangFile("de")("sel_rec").GetAttribute("text"), LangFile("de")("sel_rec").GetAttribute("text")}, {.lRecFileCC.Text, .lRecFileBCC.Text})
                    End With
                End Sub)
         Assert.NotEqual(LangFile("en")("send").GetAttribute("text"), LangFile("de")("send").GetAttribute("text"))
