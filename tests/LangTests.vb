@@ -15,12 +15,13 @@ Public Class LangTests
         UI.Run(Sub()
                    With My.Forms.Main
                        Assert.Equal(LangFile("en")("send").GetAttribute("text"), SelfService.Nosa("send"))
+                       ' The menu is rebuilt at each switch, so its items are looked up afresh.
+                       Dim item = Function(name As String) .tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = name)
                        For Each lang As String() In {({"Deutsch", "de"}), ({"English", "en"})}
-                           Dim item As ToolStripItem = .tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = lang(0))
-                           UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(item))
+                           UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(item(lang(0))))
                            Assert.Equal(lang(1), My.Settings.lang)
                            Assert.Equal(LangFile(lang(1))("send").GetAttribute("text"), .tsbSend.Text)
-                           Assert.True(CType(.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = lang(0)), ToolStripMenuItem).Checked)
+                           Assert.True(CType(item(lang(0)), ToolStripMenuItem).Checked)
                            ' A message with no template file yet is captioned unsaved in the new language.
                            Assert.EndsWith(" - " & LangFile(lang(1))("unsaved_t").GetAttribute("text"), .Text)
                        Next
@@ -29,9 +30,10 @@ Public Class LangTests
                        .tbSubject.Text = "Hello"
                        UI.Reply("Hello")
                        TemplatesTests.Click(.tsmiSave)
-                       UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Deutsch")))
+                       UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(item("Deutsch")))
                        Assert.EndsWith(" - Hello", .Text)
-                       Assert.Equal({LangFile("de")("sel_rec").GetAttribute("text"), LangFile("de")("sel_rec").GetAttribute("text")}, {.lRecFileCC.Text, .lRecFileBCC.Text})
+                       Dim placeholder As String = LangFile("de")("sel_rec").GetAttribute("text")
+                       Assert.Equal({placeholder, placeholder}, {.lRecFileCC.Text, .lRecFileBCC.Text})
                    End With
                End Sub)
         Assert.NotEqual(LangFile("en")("send").GetAttribute("text"), LangFile("de")("send").GetAttribute("text"))
