@@ -74,6 +74,8 @@ Public Class BackupRestore
         End If
         '開啟設定裡使用者的XML檔案
         Dim config As System.Configuration.Configuration = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.PerUserRoamingAndLocal)
+        ' A copy that fails is skipped, and Err keeps it for the message at the end.
+        Err.Clear()
 
         If CType(sender, Control).Name = "bBack" Then
             For Each optChk As Object In clbOpts.CheckedItems
@@ -125,7 +127,8 @@ Public Class BackupRestore
                         FileIO.FileSystem.CopyDirectory(logPath, dlg.SelectedPath & "\logs", True)
                 End Select
             Next
-            ' Shown even when every item was skipped.
+            ' Shown even when every item was skipped, but not after a failed copy.
+            If Err.Number <> 0 Then MsgBox(Nosa("inter_err") & Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
             MsgBox(Nosa("backed_up_ok"), MsgBoxStyle.Information)
 
         Else
@@ -179,6 +182,7 @@ Public Class BackupRestore
 
                 End Select
             Next
+            If Err.Number <> 0 Then MsgBox(Nosa("inter_err") & Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
             If res Then
                 MsgBox(Nosa("restored_ok"), MsgBoxStyle.Information)
             Else

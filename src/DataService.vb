@@ -1349,7 +1349,7 @@ Finish:
                         xd.Load(fn)
                         For Each xeL As XmlNode In xd("SE_LOG").ChildNodes
                             If tempName.Length > 0 Then
-                                If Not xeL("Template").InnerText.ToLower Like "*" & tempName.ToLower & "*" Then
+                                If Not xeL("Template").InnerText.ToLower.Contains(tempName.ToLower) Then
                                     Continue For
                                 End If
                             End If
@@ -1592,7 +1592,7 @@ Finish:
             arr = Split(value, vbCrLf)
             For Each s As String In arr
                 vStr = Split(s, vbTab)
-                If vStr.Length <= 2 OrElse _
+                If vStr.Length <= 3 OrElse _
                    vStr(3).Trim <> "U" OrElse _
                    vStr(1).Trim.Length <= 0 Then
                     Continue For

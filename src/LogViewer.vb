@@ -377,6 +377,7 @@ Public Class LogViewer
                         msTmp &= Item.Text & ", "
                     End If
                 Next
+                If msTmp.Length < 1 Then MsgBox(Nosa("no_data"), MsgBoxStyle.Information) : Exit Sub
                 ' Removes the trailing ", ". For example, "a@x, b@y, " becomes "a@x, b@y".
                 If msTmp.Length > 0 Then msTmp = msTmp.Substring(0, msTmp.Length - 2)
                 Clipboard.Clear()

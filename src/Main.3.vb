@@ -294,7 +294,7 @@ Partial Public Class Main
             ' The text before hPos is kept. Replace with a start position returns only the text
             ' from that 1-based position on, so hPos + 1 starts at the word and replaces its first
             ' occurrence once.
-            If userInput.Length < 1 Then t.SelectedText = userInput Else t.Text = t.Text.Substring(0, hPos) & Replace(t.Text, userInput, newItem, hPos + 1, 1)
+            If userInput.Length < 1 Then t.SelectedText = newItem Else t.Text = t.Text.Substring(0, hPos) & Replace(t.Text, userInput, newItem, hPos + 1, 1)
             t.SelectionStart = hPos + newItem.Length
             lbFilter.Visible = False
             ' Clearing the key stops Enter from also inserting a line break.

@@ -197,7 +197,7 @@ Partial Public Class Main
                             ElseIf newname.ToLower = .SelectedItems(0).Text.ToLower Then
                                 MsgBox(Nosa("not_changed"), MsgBoxStyle.Information)
                                 Exit Sub
-                            ElseIf .FindItemWithText(newname) Is Nothing Then
+                            ElseIf .FindItemWithText(newname, False, 0, False) Is Nothing Then
                                 Exit Do
                             Else
                                 MsgBox(Nosa("temp_exist"), MsgBoxStyle.Information)
@@ -206,6 +206,7 @@ Partial Public Class Main
                         Try
                             Rename(tPath & .SelectedItems(0).Text & ".amsse", tPath & newname & ".amsse")
                         Catch ex As Exception
+                            MsgBox(Nosa("inter_err") & ex.Message, MsgBoxStyle.Exclamation) : Exit Sub
                         End Try
                         ' The old item is replaced by a new one carrying the new name, which is
                         ' then selected.

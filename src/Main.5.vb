@@ -90,10 +90,11 @@ Partial Public Class Main
                         ' Any existing BGSOUND tag is removed first, so the body keeps at most one
                         ' sound.
                         cms_ItemClicked(tsmiRSound, New ToolStripItemClickedEventArgs(tsmiRSound))
+                        ' The removal sets DocumentText, which loads in the background. DoEvents lets
+                        ' it load, so the html text read below no longer holds the old tag.
+                        Application.DoEvents()
 
                         Dim html As String = wbDesign.DocumentText
-                        ' The html text is read after the removal above, so it no longer holds the
-                        ' old tag.
                         Dim idx As Integer = html.ToLower.IndexOf("</body>")
 
                         Application.DoEvents()
@@ -239,6 +240,7 @@ Partial Public Class Main
         If My.Settings.defSign.Trim.Length < 1 Then GoTo jmpSign
 
         Dim xn As XmlNode = DataService.QuerySign(My.Settings.defSign)
+        If xn Is Nothing Then GoTo jmpSign
 
         Dim str As String = xn.Attributes("content").Value
 

@@ -338,7 +338,8 @@ l:
         End If
         ' Templates are reloaded because the personalized template listed depends on the language.
         LoadTemps()
-        If tlvSche.Items.Count > 0 Then LoadTemplate(tPath & tlvTemps.SelectedItems(0).Text & ".amsse")
+        ' As in tlvTemps_SelectedIndexChanged, the load's control changes do not count as edits.
+        If tlvTemps.SelectedItems.Count > 0 Then LoadTemplate(tPath & tlvTemps.SelectedItems(0).Text & ".amsse") : templateChanged = False
     End Sub
 #End Region
 

@@ -13,6 +13,8 @@ Public Class NonOBOProg
         ' Errors are swallowed only when startPath does not end in "Debug", so debug runs still
         ' break on them.
         If Not startPath Like "*Debug" Then On Error Resume Next
+        ' The events come on the sending thread, and the rows belong to the window's thread.
+        If InvokeRequired Then Invoke(New Action(Of Integer, String)(AddressOf _smtp_Progress), id, desc) : Exit Sub
         'maybe smtp will complain reply, so we're checking.
         If tlv.Items.Item("result").SubItems(2).Text = "-" Then
             ' Only written while result is still "-", so a late progress event cannot overwrite
@@ -23,6 +25,7 @@ Public Class NonOBOProg
 
     Private Sub SMTP_ErrorOccurred(ByVal desc As String) Handles _smtp.ErrorOccurred
         If Not startPath Like "*Debug" Then On Error Resume Next
+        If InvokeRequired Then Invoke(New Action(Of String)(AddressOf SMTP_ErrorOccurred), desc) : Exit Sub
         With tlv
             ' Once the result reads success, a later error report must not put a failure reason
             ' beside it.
@@ -100,26 +103,27 @@ Public Class NonOBOProg
     Private Sub SendThread()
         If Not startPath Like "*Debug" Then On Error Resume Next
         With tlv
-            'update UI
-            .Items.Item("smtp").SubItems(2).Text = SelectSMTP(True, selProxy, _mainAcc, "")
+            'update UI, through Invoke, since the rows belong to the window's thread
+            Dim acc As String = SelectSMTP(True, selProxy, _mainAcc, "")
+            Invoke(New Action(Of String, String)(AddressOf SetRow), "smtp", acc)
             'if no usable SMTP is selected, break this.
-            If .Items.Item("smtp").SubItems(2).Text.Length > 0 Then
-                .Items.Item("prog").SubItems(2).Text = Nosa("sendi")
+            If acc.Length > 0 Then
+                Invoke(New Action(Of String, String)(AddressOf SetRow), "prog", Nosa("sendi"))
             Else
-                .Items.Item("smtp").SubItems(2).Text = "-"
+                Invoke(New Action(Of String, String)(AddressOf SetRow), "smtp", "-")
                 'force result to failure.
                 UpdateProgress(Nosa("failure"), Nosa("no_smtp"))
                 Exit Sub
             End If
             'set smtp information
-            If Not SetMailSMTPInfo(tmmMain, .Items.Item("smtp").SubItems(2).Text) Then
+            If Not SetMailSMTPInfo(tmmMain, acc) Then
                 UpdateProgress(Nosa("failure"), Nosa("lost"))
                 Exit Sub
             End If
 
             _smtp = New SMTP
 
-            If Not ConnectSMTP(_smtp, .Items.Item("smtp").SubItems(2).Text, selProxy) Then
+            If Not ConnectSMTP(_smtp, acc, selProxy) Then
                 UpdateProgress(Nosa("failure"), Nosa("not_conn"))
                 Exit Sub
             End If
@@ -135,9 +139,16 @@ Public Class NonOBOProg
         End With
     End Sub
 
+    ' Sets a row's value on the window's thread, for the sending thread.
+    Private Sub SetRow(ByVal name As String, ByVal text As String)
+        If Not startPath Like "*Debug" Then On Error Resume Next
+        tlv.Items.Item(name).SubItems(2).Text = text
+    End Sub
+
     'update overall looks and send thread stopped.
     Private Sub UpdateProgress(ByVal result As String, Optional ByVal reason As String = "")
         If Not startPath Like "*Debug" Then On Error Resume Next
+        If InvokeRequired Then Invoke(New Action(Of String, String)(AddressOf UpdateProgress), result, reason) : Exit Sub
         Dim i As Integer
         With tlv
             'update endings

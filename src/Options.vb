@@ -738,7 +738,7 @@ exit_sub:
 
         If Not startPath Like "*Debug" Then On Error Resume Next
         tbGetCopy.Enabled = cbGetCopy.Checked
-        If tbGetCopy.Enabled = True Then tbGetCopy.Select()
+        If tbGetCopy.Enabled = True AndAlso sender Is cbGetCopy Then tbGetCopy.Select()
     End Sub
 
     Private Function CheckSettings() As Boolean

@@ -84,9 +84,9 @@ Public Class PromptsManager
                     For i As Integer = lb.Items.Count - 1 To 0 Step -1
                         If lb.GetSelected(i) Then
                             ' Each entry is removed together with its trailing CRLF, the line
-                            ' ending it is written with, so no blank line is left. Only text
-                            ' followed by CRLF is matched.
-                            rs = rs.Replace(lb.Items(i).ToString & vbCrLf, "")
+                            ' ending it is written with, so no blank line is left. Only a whole
+                            ' line is matched, so another entry that ends with the same text stays.
+                            rs = (vbCrLf & rs).Replace(vbCrLf & lb.Items(i).ToString & vbCrLf, vbCrLf).Substring(2)
                             lb.Items.RemoveAt(i)
                         End If
                     Next
@@ -156,9 +156,9 @@ Public Class PromptsManager
                 Dim sr As New StreamReader(promptFile, Encoding.UTF8)
                 s = sr.ReadToEnd()
                 sr.Close()
-                ' The old entry text is swapped for the new one throughout the file, then the list
-                ' item is updated to match.
-                s = s.Replace(lb.SelectedItem.ToString, rec)
+                ' The old entry's line is swapped for the new one in the file, then the list item
+                ' is updated to match.
+                s = (vbCrLf & s).Replace(vbCrLf & lb.SelectedItem.ToString & vbCrLf, vbCrLf & rec & vbCrLf).Substring(2)
                 Dim sw As New StreamWriter(promptFile, False, Encoding.UTF8)
                 sw.Write(s)
                 sw.Close()

@@ -276,7 +276,6 @@ Public Class Schedule
         cbM.Items.Add(Nosa("last"))
         cbM.SelectedIndex = 0
         cbMonthly.Items.Clear()
-        cbMonthly.Items.Add(Nosa("last_day"))
         For a = 1 To 31
             cbMonthly.Items.Add(Format(a, "00"))
         Next

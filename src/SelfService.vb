@@ -53,6 +53,7 @@ Module SelfService
         If smtp.Connect(smtpNode.Attributes("server").Value, CInt(smtpNode.Attributes("port").Value)) = False Then
         Else
             If smtp.TestLogon Then success = True
+            smtp.Disconnect()
         End If
         smtp = Nothing
         Return success
@@ -351,8 +352,7 @@ OneHasTemplate:
                     If .cbOBO.Checked Then
                         If Not macAll.Contains(macBCC(i)) Then macAll.Add(macBCC(i))
                     Else
-                        If macTo.Contains(macBCC(i)) Then macBCC.RemoveAt(i)
-                        If macCC.Contains(macBCC(i)) Then macBCC.RemoveAt(i)
+                        If macTo.Contains(macBCC(i)) OrElse macCC.Contains(macBCC(i)) Then macBCC.RemoveAt(i)
                     End If
                 Next
 

@@ -10,7 +10,10 @@ Namespace My
 
       dataFile = fldr & "\ZALVINIA\AMSSE\amsse.xml"      'now read the data file
       If IO.File.Exists(dataFile) Then
+        Err.Clear()
         xd.Load(dataFile)
+        ' A data file that does not load stops the program as a missing one does.
+        If Err.Number <> 0 Then MsgBox(Nosa("inter_err") & Err.Description & vbNewLine & Nosa("check_data") & dataFile & vbNewLine & Nosa("stop_execution"), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Critical) : End
       Else
         MsgBox(Nosa("database_lost") & vbNewLine & dataFile & vbNewLine & Nosa("stop_execution"), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Critical)
         End
@@ -40,7 +43,8 @@ Namespace My
       DataService.DelOldResendRecords()
       DataService.UpgradeDb()
 
-      Dim n As New Threading.Thread(AddressOf BackJobs)
+      ' A background thread, so that closing the main window ends the program while the checks still wait.
+      Dim n As New Threading.Thread(AddressOf BackJobs) With {.IsBackground = True}
       n.Start()         'starts back jobs 
     End Sub
 
@@ -54,7 +58,7 @@ Namespace My
         Threading.Thread.Sleep(10000)                     'delay for 10 secs
         My.Application.DoEvents()                         'just to let some events go through
       Next
-      If Not connected Then MsgBox(SelfService.Nosa("internet_err"), MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground)
+      If Not connected Then MsgBox(SelfService.Nosa("internet_err"), MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground)
       'if we get here without a connection more than 5 minutes have elapsed. AMS will continue running anyway, but some 
       'networking tasks will fail 
 
