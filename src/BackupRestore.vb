@@ -36,7 +36,9 @@ Public Class BackupRestore
     End Sub
 
     Private Sub Buttons_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bBack.Click, bRestore.Click
-        If Not startPath Like "*Debug" Then On Error Resume Next
+        ' A step that fails is skipped, as with Resume Next, and its error is kept for the message at the end.
+        Dim failed As String = String.Empty
+        If Not startPath Like "*Debug" Then On Error GoTo Skip
 
         Dim mode As String = "B"
         If CType(sender, Control).Name = "bRestore" Then mode = "R"
@@ -74,8 +76,6 @@ Public Class BackupRestore
         End If
         '開啟設定裡使用者的XML檔案
         Dim config As System.Configuration.Configuration = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.PerUserRoamingAndLocal)
-        ' A copy that fails is skipped, and Err keeps it for the message at the end.
-        Err.Clear()
 
         If CType(sender, Control).Name = "bBack" Then
             For Each optChk As Object In clbOpts.CheckedItems
@@ -128,7 +128,7 @@ Public Class BackupRestore
                 End Select
             Next
             ' Shown even when every item was skipped, but not after a failed copy.
-            If Err.Number <> 0 Then MsgBox(Nosa("inter_err") & Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
+            If failed.Length > 0 Then MsgBox(failed, MsgBoxStyle.Exclamation) : Exit Sub
             MsgBox(Nosa("backed_up_ok"), MsgBoxStyle.Information)
 
         Else
@@ -182,7 +182,7 @@ Public Class BackupRestore
 
                 End Select
             Next
-            If Err.Number <> 0 Then MsgBox(Nosa("inter_err") & Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
+            If failed.Length > 0 Then MsgBox(failed, MsgBoxStyle.Exclamation) : Exit Sub
             If res Then
                 MsgBox(Nosa("restored_ok"), MsgBoxStyle.Information)
             Else
@@ -190,7 +190,10 @@ Public Class BackupRestore
             End If
 
         End If
-
+        Exit Sub
+Skip:
+        failed = Err.Description
+        Resume Next
     End Sub
 
     Private Sub LoadLangText()

@@ -32,7 +32,8 @@ Public Class BackupTests
                    UI.Invoke(My.Forms.Main, "ToolbarClicked", My.Forms.Main.tsbBR)
                End Sub)
         Assert.Equal(New String() {Nosa("back_root"), Nosa("backed_up_ok"), Nosa("override"), Nosa("restored_ok")}, UI.Messages.Take(4).ToArray())
-        Assert.StartsWith(Nosa("inter_err"), UI.Messages(4))
+        ' The failed copy's error is shown instead of the success message.
+        Assert.Contains("/proc/", UI.Messages.Last())
         Assert.True(File.Exists(Path.Combine(target, "amsse.xml")))
         Assert.True(Directory.Exists(Path.Combine(target, "logs")))
         Assert.Equal("<SE_TEMP />", File.ReadAllText(Path.Combine(Program.DataFolder, "templates", "Welcome.amsse")))

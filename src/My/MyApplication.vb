@@ -13,7 +13,7 @@ Namespace My
         Err.Clear()
         xd.Load(dataFile)
         ' A data file that does not load stops the program as a missing one does.
-        If Err.Number <> 0 Then MsgBox(Nosa("inter_err") & Err.Description & vbNewLine & Nosa("check_data") & dataFile & vbNewLine & Nosa("stop_execution"), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Critical) : End
+        If Err.Number <> 0 Then MsgBox(Nosa("check_data") & dataFile & vbNewLine & Nosa("stop_execution"), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Critical) : End
       Else
         MsgBox(Nosa("database_lost") & vbNewLine & dataFile & vbNewLine & Nosa("stop_execution"), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Critical)
         End
@@ -54,6 +54,8 @@ Namespace My
       'this block checks connectivity 
       Dim connected As Boolean = False
       For i As Integer = 1 To 30           'check for connectivity 30 times
+        ' At exit Mono stops a background thread with an abort that On Error Resume Next skips, so the loop ends itself.
+        If Environment.HasShutdownStarted Then Exit Sub
         If SelfService.CheckConnection() Then connected = True : Exit For    'has connectivity - no need for prompt       
         Threading.Thread.Sleep(10000)                     'delay for 10 secs
         My.Application.DoEvents()                         'just to let some events go through
