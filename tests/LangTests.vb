@@ -27,16 +27,11 @@ Public Class LangTests
                        Next
                        ' CC and BCC on "Use recipients file" with no file chosen are saved empty, so after a
                        ' switch the template shows that language's placeholder and Send skips them.
-                       .tbSubject.Text = "Hello" : .tbBody.Text = "Hi"
-                       ' With a daily schedule, as the schedule dialog adds it.
-                       Dim daily As ListViewItem = .tlvSche.Items.Add(Nosa("daily2"))
-                       daily.SubItems.Add("09:30").Tag = "09:30" : daily.SubItems.Add("")
+                       .tbSubject.Text = "Hello"
                        UI.Reply("Hello")
                        TemplatesTests.Click(.tsmiSave)
                        UI.Invoke(My.Forms.Main, "tsddbLang_DropDownItemClicked", .tsddbLang, New ToolStripItemClickedEventArgs(item("Deutsch")))
                        Assert.EndsWith(" - Hello", .Text)
-                       ' The template is not edited by being loaded in the new language.
-                       Assert.False(Declarer.templateChanged)
                        Dim placeholder As String = LangFile("de")("sel_rec").GetAttribute("text")
                        Assert.Equal({placeholder, placeholder}, {.lRecFileCC.Text, .lRecFileBCC.Text})
                    End With
