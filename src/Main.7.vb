@@ -339,7 +339,7 @@ l:
         ' Templates are reloaded because the personalized template listed depends on the language.
         LoadTemps()
         ' As in tlvTemps_SelectedIndexChanged, the load's control changes do not count as edits.
-        If tlvTemps.SelectedItems.Count > 0 Then LoadTemplate(tPath & tlvTemps.SelectedItems(0).Text & ".amsse") : templateChanged = False
+        If tlvSche.Items.Count > 0 AndAlso tlvTemps.SelectedItems.Count > 0 Then LoadTemplate(tPath & tlvTemps.SelectedItems(0).Text & ".amsse") : templateChanged = False
     End Sub
 #End Region
 
