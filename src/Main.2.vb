@@ -3,10 +3,8 @@ Imports System.Security.Cryptography
 Imports System.Threading
 Imports System.Runtime.ExceptionServices
 Imports TSSFL
-Imports TSSFL.UtilityClass
 Imports TSSFL.UIControl
 Imports Microsoft.Win32
-Imports PieChart
 
 Partial Public Class Main
     Inherits System.Windows.Forms.Form

@@ -8,7 +8,6 @@ Imports System.Windows.Forms
 Imports System.Windows.Forms.ToolStripButton
 Imports System.Xml.Serialization
 Imports System.Threading
-Imports PieChart
 
 Partial Public Class Main
     Inherits System.Windows.Forms.Form

@@ -4,7 +4,6 @@ Imports System.ComponentModel
 Imports System.IO
 Imports System.Net.Mail
 Imports System.Text
-Imports BRIROVO.Language
 Imports TSSFL.UIControl
 Imports TSSFL.Utility
 

@@ -1,6 +1,5 @@
 Imports System.Threading, System.Windows.Forms
 Imports TSSFL.Net.Mail
-Imports sofTools, oWins
 Imports System.Runtime.InteropServices
 
 Public Class NonOBOProg

@@ -1,5 +1,5 @@
 Imports System.io, System.Net, System.Net.Mail, System.Security
-Imports TSSFL, TSSFL.Compression, TSSFL.Crypto, TSSFL.General, TSSFL.Net, TSSFL.Net.Mail, TSSFL.Windows
+Imports TSSFL, TSSFL.Net, TSSFL.Net.Mail
 
 Public Class SelRecs
     Private Sub Buttons_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bOpen.Click, bOK.Click, bClear.Click, bDel.Click
