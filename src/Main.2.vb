@@ -371,7 +371,7 @@ Partial Public Class Main
         Me.tsmiSave = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmiSaveAs = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsbSend = New System.Windows.Forms.ToolStripButton()
-        Me.zalvinia2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.tsddbInsert = New System.Windows.Forms.ToolStripDropDownButton()
         Me.tsmiSign = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmiMacro = New System.Windows.Forms.ToolStripMenuItem()
@@ -679,7 +679,7 @@ Partial Public Class Main
         Me.ts.Dock = System.Windows.Forms.DockStyle.None
         Me.ts.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
         Me.ts.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ts.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbNew, Me.tsddbSave, Me.tsbSend, Me.zalvinia2, Me.tsddbInsert, Me.tsddbEdit, Me.tsbFind, Me.tsddbToggle, Me.ToolStripSeparator8, Me.tsbMacros, Me.tsddbLogs, Me.tsbPrompts, Me.tsbBR, Me.tsbOpt, Me.tsddbTools, Me.ToolStripSeparator9, Me.tsddbLicense, Me.ToolStripSeparator13, Me.tsbSteps, Me.tsddbHelp, Me.tsddbLang})
+        Me.ts.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbNew, Me.tsddbSave, Me.tsbSend, Me.ToolStripSeparator1, Me.tsddbInsert, Me.tsddbEdit, Me.tsbFind, Me.tsddbToggle, Me.ToolStripSeparator8, Me.tsbMacros, Me.tsddbLogs, Me.tsbPrompts, Me.tsbBR, Me.tsbOpt, Me.tsddbTools, Me.ToolStripSeparator9, Me.tsddbLicense, Me.ToolStripSeparator13, Me.tsbSteps, Me.tsddbHelp, Me.tsddbLang})
         Me.ts.Location = New System.Drawing.Point(3, 0)
         Me.ts.Name = "ts"
         Me.ts.Size = New System.Drawing.Size(1050, 70)
@@ -737,10 +737,10 @@ Partial Public Class Main
         Me.tsbSend.Text = "Send"
         Me.tsbSend.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         '
-        'zalvinia2
+        'ToolStripSeparator1
         '
-        Me.zalvinia2.Name = "zalvinia2"
-        Me.zalvinia2.Size = New System.Drawing.Size(6, 70)
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 70)
         '
         'tsddbInsert
         '

@@ -156,7 +156,7 @@ Partial Public Class Main
                     fontSize = "7"
             End Select
             wbDesign.Document.ExecCommand("FontSize", False, fontSize)
-            ToneInterface()
+            LayoutInterface()
         Else
             ' Going back to plain keeps only InnerText, so all formatting and markup are dropped.
             If Not wbDesign.Document Is Nothing Then tbBody.Text = wbDesign.Document.Body.InnerText
@@ -174,7 +174,7 @@ Partial Public Class Main
         wbDesign.Document.DomDocument.designMode = "on"
     End Sub
 
-    Private Sub tc_Deselected( _
+    Private Sub tcR_Deselected( _
     ByVal sender As Object, _
     ByVal e As System.Windows.Forms.TabControlEventArgs) Handles tcR.Deselected
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
@@ -192,8 +192,7 @@ Partial Public Class Main
     ByVal sender As Object, _
     ByVal e As System.EventArgs) Handles cbFontSize.SelectedIndexChanged, cbFontName.SelectedIndexChanged, tcR.SelectedIndexChanged
         If Not (Declarer.startPath Like "*Debug") Then On Error Resume Next
-        Dim b As Control = CType(sender, Control)
-        Select Case b.Name
+        Select Case CType(sender, Control).Name
             Case "cbFontName"
                 wbDesign.Document.ExecCommand("FontName", False, cbFontName.Text)
             Case "cbFontSize"

@@ -27,7 +27,7 @@ Partial Public Class Main
             bFiles.Click, bFolders.Click, bRun.Click, bDel.Click, bCls.Click, bLine.Click, bBackground.Click
 
         Dim c As Control = sender
-        Dim cmd As String = String.Empty
+        Dim queueText As String = String.Empty
         ' Every button click hides the colour panel and the filter list. bFore and bBack show the
         ' colour panel again below.
         pColor.Visible = False
@@ -87,7 +87,7 @@ Partial Public Class Main
                     Do
                         If Not writingQueue Then
                             Dim srQ As New StreamReader(queueFile, System.Text.Encoding.UTF8)
-                            cmd = srQ.ReadToEnd()
+                            queueText = srQ.ReadToEnd()
                             srQ.Close()
 
                             For Each lvix As ListViewItem In tlvQueue.SelectedItems
@@ -96,13 +96,13 @@ Partial Public Class Main
                                 ' + "|Y|" + CRLF. For example, an item "News" due at 09:30 gives
                                 ' "|News|<date> 09:30:00|Y|" plus CRLF. A line in any other form
                                 ' stays in the file, and every matching copy is removed.
-                                cmd = cmd.Replace("|" & lvix.Text & "|" & Format(CDate(lvix.Tag), "yyyy-MM-dd HH:mm") & ":00|Y|" & vbCrLf, "")
+                                queueText = queueText.Replace("|" & lvix.Text & "|" & Format(CDate(lvix.Tag), "yyyy-MM-dd HH:mm") & ":00|Y|" & vbCrLf, "")
                                 tlvQueue.Items.Remove(lvix)
                             Next
                             ' Append is False, so the whole file is replaced by the filtered text,
                             ' written back as UTF-8 like it was read.
                             Dim swQ As New StreamWriter(queueFile, False, System.Text.Encoding.UTF8)
-                            swQ.Write(cmd)
+                            swQ.Write(queueText)
                             swQ.Close()
                             Exit Do
                         End If
@@ -122,16 +122,16 @@ Partial Public Class Main
                     Do
                         If Not writingQueue Then
                             Dim srQ As New StreamReader(queueFile, System.Text.Encoding.UTF8)
-                            cmd = srQ.ReadToEnd()
+                            queueText = srQ.ReadToEnd()
                             srQ.Close()
 
                             For Each lvix As ListViewItem In tlvQueue.Items
-                                cmd = cmd.Replace("|" & lvix.Text & "|" & Format(CDate(lvix.Tag), "yyyy-MM-dd HH:mm") & ":00|Y|" & vbCrLf, "")
+                                queueText = queueText.Replace("|" & lvix.Text & "|" & Format(CDate(lvix.Tag), "yyyy-MM-dd HH:mm") & ":00|Y|" & vbCrLf, "")
                             Next
 
                             tlvQueue.Items.Clear()
                             Dim swQ As New StreamWriter(queueFile, False, System.Text.Encoding.UTF8)
-                            swQ.Write(cmd)
+                            swQ.Write(queueText)
                             swQ.Close()
                             Exit Do
                         End If
@@ -249,7 +249,7 @@ Partial Public Class Main
 
             Case "bSelRecFileTo", "bSelRecFileCC", "bSelRecFileBCC"
                 ' Any button name other than the To and CC ones maps to the BCC label.
-                Dim lrex As Label = IIf(c.Name = "bSelRecFileTo", lRecFileTo, IIf(c.Name = "bSelRecFileCC", lRecFileCC, lRecFileBCC))
+                Dim lRecFile As Label = IIf(c.Name = "bSelRecFileTo", lRecFileTo, IIf(c.Name = "bSelRecFileCC", lRecFileCC, lRecFileBCC))
                 Dim errmsg As String = Nosa("same_rec")
                 Dim recfile As String
                 ' A file already used by another recipient field whose file option is checked is
@@ -258,21 +258,21 @@ Partial Public Class Main
                 Do
                     recfile = SelRecFile()
                     If recfile.Length > 0 Then
-                        If lrex Is lRecFileTo Then
+                        If lRecFile Is lRecFileTo Then
                             If rbFileCC.Checked AndAlso lRecFileCC.Text = recfile Then
                                 MsgBox(errmsg, MsgBoxStyle.Information)
                             ElseIf rbFileBCC.Checked AndAlso lRecFileBCC.Text = recfile Then
                                 MsgBox(errmsg, MsgBoxStyle.Information)
                             Else : Exit Do
                             End If
-                        ElseIf lrex Is lRecFileCC Then
+                        ElseIf lRecFile Is lRecFileCC Then
                             If rbFile.Checked AndAlso lRecFileTo.Text = recfile Then
                                 MsgBox(errmsg, MsgBoxStyle.Information)
                             ElseIf rbFileBCC.Checked AndAlso lRecFileBCC.Text = recfile Then
                                 MsgBox(errmsg, MsgBoxStyle.Information)
                             Else : Exit Do
                             End If
-                        ElseIf lrex Is lRecFileBCC Then
+                        ElseIf lRecFile Is lRecFileBCC Then
                             If rbFile.Checked AndAlso lRecFileTo.Text = recfile Then
                                 MsgBox(errmsg, MsgBoxStyle.Information)
                             ElseIf rbFileCC.Checked AndAlso lRecFileCC.Text = recfile Then
@@ -284,27 +284,27 @@ Partial Public Class Main
                     Else : Exit Sub
                     End If
                 Loop
-                lrex.Text = recfile
+                lRecFile.Text = recfile
                 templateChanged = True
 
             Case "bViewRecFile", "bViewRecFileCC", "bViewRecFileBCC"
-                Dim lrex As Label = IIf(c.Name = "bViewRecFile", lRecFileTo, IIf(c.Name = "bViewRecFileCC", lRecFileCC, lRecFileBCC))
+                Dim lRecFile As Label = IIf(c.Name = "bViewRecFile", lRecFileTo, IIf(c.Name = "bViewRecFileCC", lRecFileCC, lRecFileBCC))
                 ' A label showing the "sel_rec" text means no file has been chosen.
-                If lrex.Text <> Nosa("sel_rec") Then
-                    If FileIO.FileSystem.FileExists(lrex.Text) Then
-                        TFile.ExecFileFolder(lrex.Text)
+                If lRecFile.Text <> Nosa("sel_rec") Then
+                    If FileIO.FileSystem.FileExists(lRecFile.Text) Then
+                        TFile.ExecFileFolder(lRecFile.Text)
                     Else
-                        MsgBox(Nosa("file_no_exist") & vbCrLf & lrex.Text, MsgBoxStyle.Information)
+                        MsgBox(Nosa("file_no_exist") & vbCrLf & lRecFile.Text, MsgBoxStyle.Information)
                     End If
                 Else
                     MsgBox(Nosa("sel_recfile"), MsgBoxStyle.Information)
                 End If
 
             Case "bClsFileTo", "bClsFileCC", "bClsFileBCC"
-                Dim lrex As Label = IIf(c.Name = "bClsFileTo", lRecFileTo, IIf(c.Name = "bClsFileCC", lRecFileCC, lRecFileBCC))
+                Dim lRecFile As Label = IIf(c.Name = "bClsFileTo", lRecFileTo, IIf(c.Name = "bClsFileCC", lRecFileCC, lRecFileBCC))
                 ' The template is flagged as changed only when a file was actually cleared.
-                If lrex.Text <> Nosa("sel_rec") Then templateChanged = True
-                lrex.Text = Nosa("sel_rec")
+                If lRecFile.Text <> Nosa("sel_rec") Then templateChanged = True
+                lRecFile.Text = Nosa("sel_rec")
 
             Case "bBold"
                 wbDesign.Document.ExecCommand("Bold", False, VariantType.Null)

@@ -210,28 +210,28 @@ Partial Public Class Main
                                         FontStyle.Regular, FontStyle.Italic)), GraphicsUnit.Pixel)
 
         'signature
-        Dim str2Go As String = String.Empty
+        Dim fontSize As String = String.Empty
 
-        ' Point sizes map to HTML font sizes 1 to 7. Any other size leaves str2Go empty, and the
+        ' Point sizes map to HTML font sizes 1 to 7. Any other size leaves fontSize empty, and the
         ' size attribute then has no value.
         Select Case My.Settings.defSize
             Case "8"
-                str2Go = "1"
+                fontSize = "1"
             Case "10"
-                str2Go = "2"
+                fontSize = "2"
             Case "12"
-                str2Go = "3"
+                fontSize = "3"
             Case "14"
-                str2Go = "4"
+                fontSize = "4"
             Case "18"
-                str2Go = "5"
+                fontSize = "5"
             Case "24"
-                str2Go = "6"
+                fontSize = "6"
             Case "36"
-                str2Go = "7"
+                fontSize = "7"
         End Select
 
-        wbDesign.DocumentText = "<html><body><font face=""" & My.Settings.defFont & """ size=" & str2Go & "></font></body></html>"
+        wbDesign.DocumentText = "<html><body><font face=""" & My.Settings.defFont & """ size=" & fontSize & "></font></body></html>"
 
         ' Skipping to jmpSign still sets the mail type and the flags, but tbSource and wbPreview
         ' are not synced.
@@ -247,14 +247,14 @@ Partial Public Class Main
         ' Type "T" holds the signature text itself. Any other type holds a file path.
         If xn.Attributes("type").Value = "T" Then
             tbBody.Text = str
-            wbDesign.DocumentText = "<html><body><font face=""" & My.Settings.defFont & """ size=" & str2Go & ">" & tbBody.Text & "</font></body></html>"
+            wbDesign.DocumentText = "<html><body><font face=""" & My.Settings.defFont & """ size=" & fontSize & ">" & tbBody.Text & "</font></body></html>"
         Else
             If Not FileIO.FileSystem.FileExists(str) Then GoTo jmpSign
 
-            Dim sbT As New System.IO.StreamReader(str, System.Text.Encoding.Default)
-            Dim sbText As String = sbT.ReadToEnd()
-            sbT.Close()
-            sbT = Nothing
+            Dim sr As New System.IO.StreamReader(str, System.Text.Encoding.Default)
+            Dim sbText As String = sr.ReadToEnd()
+            sr.Close()
+            sr = Nothing
 
             ' An .htm or .html file replaces the whole document. DoEvents lets it load before its
             ' plain text is read back into tbBody.
@@ -264,7 +264,7 @@ Partial Public Class Main
                 tbBody.Text = wbDesign.Document.Body.InnerText
             Else
                 tbBody.Text = sbText
-                wbDesign.DocumentText = "<html><body><font face=""" & My.Settings.defFont & """ size=" & str2Go & ">" & sbText & "</font></body></html>"
+                wbDesign.DocumentText = "<html><body><font face=""" & My.Settings.defFont & """ size=" & fontSize & ">" & sbText & "</font></body></html>"
             End If
         End If
 
@@ -289,8 +289,7 @@ jmpSign:
 
         ' The default marker is stripped from the menu text to get the signature name for the
         ' lookup.
-        Dim str As String = e.ClickedItem.Text.Replace(SelfService.Nosa("def"), "")
-        Dim xn As XmlNode = DataService.QuerySign(str)
+        Dim xn As XmlNode = DataService.QuerySign(e.ClickedItem.Text.Replace(SelfService.Nosa("def"), ""))
 
         If xn Is Nothing Then Exit Sub
         If xn.Attributes("type").Value = "T" Then '文本
@@ -307,10 +306,10 @@ jmpSign:
         Else
             If Not FileIO.FileSystem.FileExists(xn.Attributes("content").Value) Then Exit Sub
 
-            Dim sbI As New StreamReader(xn.Attributes("content").Value, System.Text.Encoding.Default)
-            strText = sbI.ReadToEnd
-            sbI.Close()
-            sbI = Nothing
+            Dim sr As New StreamReader(xn.Attributes("content").Value, System.Text.Encoding.Default)
+            strText = sr.ReadToEnd
+            sr.Close()
+            sr = Nothing
 
             If Strings.Right(xn.Attributes("content").Value.ToLower, 4) = ".htm" OrElse Strings.Right(xn.Attributes("content").Value.ToLower, 5) = ".html" Then
                 ' HTML is loaded into the preview and copied from there, so the pasted content
@@ -366,10 +365,10 @@ jmpSign:
 
         Dim strText As String = String.Empty
 
-        Dim sbI As New StreamReader(sFile, System.Text.Encoding.Default)
-        strText = sbI.ReadToEnd
-        sbI.Close()
-        sbI = Nothing
+        Dim sr As New StreamReader(sFile, System.Text.Encoding.Default)
+        strText = sr.ReadToEnd
+        sr.Close()
+        sr = Nothing
 
         If Strings.Right(sFile.ToLower, 4) = ".htm" OrElse Strings.Right(sFile.ToLower, 5) = ".html" Then
             wbPreview.DocumentText = strText

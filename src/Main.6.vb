@@ -186,9 +186,8 @@ Partial Public Class Main
                     LogViewer.ShowDialog()
 
                 Case "tsmiServiceLog"
-                    Dim l As New IO.FileInfo(dataFile)
                     ' service.log is looked for in the same folder as the data file.
-                    TFile.ExecFileFolder(l.DirectoryName & "\service.log")
+                    TFile.ExecFileFolder(New IO.FileInfo(dataFile).DirectoryName & "\service.log")
             End Select
         End With
     End Sub
@@ -300,13 +299,13 @@ Partial Public Class Main
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub tlv_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tlvAtts.DragDrop
+    Private Sub tlvAtts_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tlvAtts.DragDrop
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim attachements As String() = e.Data.GetData(DataFormats.FileDrop)
+            Dim attachments As String() = e.Data.GetData(DataFormats.FileDrop)
 
-            For Each f As String In attachements
+            For Each f As String In attachments
                 If FileIO.FileSystem.DirectoryExists(f) Then
                     AttachFolder(f)
                 ElseIf FileIO.FileSystem.FileExists(f) Then
@@ -368,18 +367,18 @@ Partial Public Class Main
 
 #End Region
 
-#Region "Inferface Toning"
+#Region "Interface Layout"
 
     Private Sub sc_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles scMain.SizeChanged, scLeft.SizeChanged, scRight.SizeChanged, scLB.SizeChanged
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        ToneInterface()
+        LayoutInterface()
     End Sub
 
     Private Sub sc_SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles scMain.SplitterMoved, scLeft.SplitterMoved, scRight.SplitterMoved, scLB.SplitterMoved
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        ToneInterface()
+        LayoutInterface()
 
         ' A distance is remembered only while both panels are showing, so the collapse toggles
         ' above always restore a layout with both panels visible.
@@ -396,7 +395,7 @@ Partial Public Class Main
         Return If(sc.Orientation = Orientation.Horizontal, sc.Height, sc.Width) - sc.SplitterDistance - sc.SplitterWidth
     End Function
 
-    Private Sub ToneInterface()
+    Private Sub LayoutInterface()
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         ' Layout is skipped until the form is shown, because sizes raised during start-up are not

@@ -79,7 +79,7 @@ Partial Public Class Main
         If Me.WindowState = FormWindowState.Minimized Then Me.Hide()
     End Sub
 
-    Private Sub tPos_Tick(sender As Object, e As EventArgs) Handles tStart.Tick
+    Private Sub tStart_Tick(sender As Object, e As EventArgs) Handles tStart.Tick
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' The timer is stopped on its first tick, so this startup step runs once.
         tStart.Stop()

@@ -224,7 +224,7 @@ Public Module Program
                    ' cancelled), taken here so that it comes at the same point in every test.
                    _main.tStart.Stop()
                    UI.Reply()
-                   UI.Invoke(_main, "tPos_Tick", _main, EventArgs.Empty)
+                   UI.Invoke(_main, "tStart_Tick", _main, EventArgs.Empty)
                End Sub)
     End Sub
 
