@@ -60,10 +60,10 @@ Public Class About
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = Nosa("about") & "Auto Mail Sender™ Standard Edition"
+        Me.Text = Nosa("about") & EFN
         lMember.Text = Nosa("tms")
-        lVer.Text = Nosa("version") & "11.0 (" & Nosa("build") & "082)"
-        lCopyright.Text = Nosa("copyright") & "2004-2017 ZaldaNor Software. " & Nosa("rights")
+        lVer.Text = Nosa("version") & MAIN_VER & " (" & Nosa("build") & BUILD_VER & ")"
+        lCopyright.Text = Nosa("copyright") & COPYRIGHT & " ZaldaNor Software. " & Nosa("rights")
         lLicensed.Text = Nosa("licensed_to")
 
         tt.SetToolTip(pbCompLogo, Nosa("comp_home"))

@@ -68,9 +68,7 @@ Public Class BackupRestore
                 Exit Sub
             End If
         Else
-            ' The style adds up to 35: AbortRetryIgnore (2) plus OkCancel (1) gives 3, which is
-            ' YesNoCancel, plus Question (32). Only Yes goes on.
-            If MsgBox(Nosa("override"), MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then
+            If MsgBox(Nosa("override"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then
                 Exit Sub
             End If
         End If
@@ -86,7 +84,7 @@ Public Class BackupRestore
                         If FileIO.FileSystem.FileExists(dlg.SelectedPath & "\amsse.xml") Then
                             ' Same Yes/No/Cancel prompt: any answer but Yes skips this item and
                             ' keeps the existing backup file.
-                            If MsgBox(Nosa("exist_basic"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
+                            If MsgBox(Nosa("exist_basic"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then
                                 Continue For
                             End If
                         End If
@@ -94,7 +92,7 @@ Public Class BackupRestore
 
                     Case Nosa("settings")
                         If FileIO.FileSystem.FileExists(dlg.SelectedPath & "\user.config") Then
-                            If MsgBox(Nosa("exist_settings"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
+                            If MsgBox(Nosa("exist_settings"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then
                                 Continue For
                             End If
                         End If
@@ -102,7 +100,7 @@ Public Class BackupRestore
 
                     Case Nosa("templates")
                         If FileIO.FileSystem.DirectoryExists(dlg.SelectedPath & "\templates") Then
-                            If MsgBox(Nosa("exist_templates"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
+                            If MsgBox(Nosa("exist_templates"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then
                                 Continue For
                             End If
                         End If
@@ -112,7 +110,7 @@ Public Class BackupRestore
 
                     Case Nosa("prompts")
                         If FileIO.FileSystem.FileExists(dlg.SelectedPath & "\prompts.txt") Then
-                            If MsgBox(Nosa("exist_prompts"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
+                            If MsgBox(Nosa("exist_prompts"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then
                                 Continue For
                             End If
                         End If
@@ -120,7 +118,7 @@ Public Class BackupRestore
 
                     Case Nosa("sent_logs")
                         If FileIO.FileSystem.DirectoryExists(dlg.SelectedPath & "\logs") Then
-                            If MsgBox(Nosa("exist_log"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
+                            If MsgBox(Nosa("exist_log"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then
                                 Continue For
                             End If
                         End If

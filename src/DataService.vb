@@ -52,8 +52,7 @@ Module DataService
             If .SelectedItems.Count > 0 Then
                 If MsgBox(Nosa("del_mac_p"), _
                           MsgBoxStyle.Question _
-                          Or MsgBoxStyle.AbortRetryIgnore _
-                          Or MsgBoxStyle.OkCancel) <> MsgBoxResult.Yes Then Exit Sub
+                          Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
             Else
                 MsgBox(Nosa("sel_mac_d"), _
                        MsgBoxStyle.Information)
@@ -98,8 +97,7 @@ Module DataService
 
             If MsgBox(Nosa("del_smtp_p"), _
                       MsgBoxStyle.Question _
-                      Or MsgBoxStyle.AbortRetryIgnore _
-                      Or MsgBoxStyle.OkCancel) <> MsgBoxResult.Yes _
+                      Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes _
             Then Exit Sub
 
             Try
@@ -148,8 +146,7 @@ Module DataService
 
             If MsgBox(Nosa("del_proxy_p"), _
                       MsgBoxStyle.Question _
-                      Or MsgBoxStyle.AbortRetryIgnore _
-                      Or MsgBoxStyle.OkCancel) <> MsgBoxResult.Yes _
+                      Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes _
             Then Exit Sub
 
             Try
@@ -195,8 +192,7 @@ Module DataService
 
             If MsgBox(Nosa("del_sign_p"), _
                       MsgBoxStyle.Question _
-                      Or MsgBoxStyle.AbortRetryIgnore _
-                      Or MsgBoxStyle.OkCancel) <> MsgBoxResult.Yes _
+                      Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes _
             Then Exit Sub
 
             Try
@@ -425,7 +421,7 @@ Module DataService
                 Dim task() As String
                 Dim fi As IO.FileInfo = New IO.FileInfo(datFile)
 
-                Main.Text = "Auto Mail Sender™ Standard Edition - " & fi.Name.Replace(fi.Extension, "")
+                Main.Text = EFN & " - " & fi.Name.Replace(fi.Extension, "")
 
                 Dim xd As New XmlDocument
                 xd.Load(datFile)
@@ -958,7 +954,7 @@ Module DataService
             MsgBox(Nosa("need_info"), MsgBoxStyle.Information)
         Else
             With Main
-                Dim vt As String = .Text.Replace("Auto Mail Sender™ Standard Edition - ", "").Trim
+                Dim vt As String = .Text.Replace(EFN & " - ", "").Trim
                 If vt = Nosa("unsaved_t") OrElse saveAs Then
                     If vt = Nosa("unsaved_t") Then
                         vt = IIf(.tbSubject.Text.Trim.Length < 1, "new-template-" & Format(Now, "yyyyMMdd"), .tbSubject.Text.Trim)
@@ -970,7 +966,7 @@ Module DataService
                             GoTo Finish
                         Else
                             If .tlvTemps.FindItemWithText(vt, False, 0, False) IsNot Nothing Then
-                                Select Case MsgBox(Nosa("temp_exists"), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
+                                Select Case MsgBox(Nosa("temp_exists"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
                                     Case MsgBoxResult.Yes
                                         Exit While
                                     Case MsgBoxResult.No
@@ -1098,7 +1094,7 @@ Module DataService
                         .tlvTemps.Items.Add(vt).Selected = True
                     End If
 
-                    Main.Text = "Auto Mail Sender™ Standard Edition - " & vt
+                    Main.Text = EFN & " - " & vt
                 Catch ex As Exception
                     MsgBox(Nosa("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
                     GoTo Finish

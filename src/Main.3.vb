@@ -115,7 +115,7 @@ Partial Public Class Main
         ' pass and then clears itself.
         If _doNothing Then _doNothing = False : Exit Sub
         If rbPlain.Checked And _R2PPrompt Then
-            Dim dr As MsgBoxResult = MsgBox(SelfService.Nosa("lose_format"), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
+            Dim dr As MsgBoxResult = MsgBox(SelfService.Nosa("lose_format"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
             If Not dr = MsgBoxResult.Yes Then
                 _doNothing = True
                 rbRich.Checked = True : Exit Sub
@@ -374,7 +374,7 @@ Partial Public Class Main
                 ' A window title equal to the unsaved caption means no template file exists yet,
                 ' so saving is skipped. Otherwise the template is saved first, and a failed save
                 ' cancels the send.
-                If Not Text = "Auto Mail Sender™ Standard Edition - " & SelfService.Nosa("unsaved_t") Then
+                If Not Text = EFN & " - " & SelfService.Nosa("unsaved_t") Then
                     If Not DataService.SaveTemplate(False) Then Exit Sub
                 End If
                 ' Sending happens only once doneJobs is set. Otherwise the user gets a message

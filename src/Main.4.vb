@@ -69,7 +69,7 @@ Partial Public Class Main
                     Next
                     ' When the title shows the unsaved marker, the template has no saved file yet,
                     ' so the change is only flagged. Otherwise it is saved at once.
-                    If Text <> "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t") Then DataService.SaveTemplate(False) Else templateChanged = True
+                    If Text <> EFN & " - " & Nosa("unsaved_t") Then DataService.SaveTemplate(False) Else templateChanged = True
 
                 End If
 
@@ -147,7 +147,7 @@ Partial Public Class Main
                     MsgBox(Nosa("no_sche_c"), MsgBoxStyle.Information)
                 ElseIf MsgBox(Nosa("clear_sche"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                     tlvSche.Items.Clear()
-                    If Text <> "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t") Then DataService.SaveTemplate(False) Else templateChanged = True
+                    If Text <> EFN & " - " & Nosa("unsaved_t") Then DataService.SaveTemplate(False) Else templateChanged = True
                 End If
 
             Case "bAdd"

@@ -156,7 +156,7 @@ Partial Public Class Main
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         'R2P means prompt before you really complete your work
         _R2PPrompt = False
-        Me.Text = "Auto Mail Sender™ Standard Edition - " & SelfService.Nosa("unsaved_t")
+        Me.Text = EFN & " - " & SelfService.Nosa("unsaved_t")
 
         'defSMTP
         If My.Settings.defSMTP.Length > 0 Then

@@ -40,7 +40,7 @@ Partial Public Class Main
         If templateChanged Then
             ' Pending edits to the template being left are saved before the next one loads, unless
             ' the window title shows the unsaved marker.
-            If Me.Text <> "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t") Then SaveTemplate(False)
+            If Me.Text <> EFN & " - " & Nosa("unsaved_t") Then SaveTemplate(False)
         End If
         ' _R2PPrompt is held False for the duration of the load and restored to True afterwards.
         _R2PPrompt = False
@@ -87,7 +87,7 @@ Partial Public Class Main
         If My.Settings.startPos = "T" Then Me.Hide()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         If cbAcc.Items.Count < 1 Then
-            If MsgBox(Nosa("create_smtp"), MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Question + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel) = MsgBoxResult.Yes Then
+            If MsgBox(Nosa("create_smtp"), MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                 Me.Tag = 0
                 Options.ShowDialog(Me)
             End If
@@ -176,7 +176,7 @@ l:
     Private Sub LoadLangText()
         Dim m As Boolean
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        tsmiAbout.Text = Nosa("about") & "Auto Mail Sender™ Standard Edition"
+        tsmiAbout.Text = Nosa("about") & EFN
         LoadSignsMain()
         LoadMacrosMenu("Main")
         For Each tmp As Object In ts.Items
@@ -284,16 +284,16 @@ l:
         ' texts tested below and in tsddbLang_DropDownItemClicked.
         With tsddbLang
             .DropDownItems.Clear()
-            .DropDownItems.Add("Deutsch")
-            .DropDownItems.Add("English")
-            .DropDownItems.Add("Español")
-            .DropDownItems.Add("Français")
-            .DropDownItems.Add("Português (Brasil)")
-            .DropDownItems.Add("Türkçe")
-            .DropDownItems.Add("简体中文")
-            .DropDownItems.Add("繁體中文")
-            .DropDownItems.Add("日本語")
-            .DropDownItems.Add("한국어")
+            .DropDownItems.Add(DE)
+            .DropDownItems.Add(EN)
+            .DropDownItems.Add(ES)
+            .DropDownItems.Add(FR)
+            .DropDownItems.Add(PT_BR)
+            .DropDownItems.Add(TR)
+            .DropDownItems.Add(SC)
+            .DropDownItems.Add(TC)
+            .DropDownItems.Add(JA)
+            .DropDownItems.Add(KO)
             ' A "-" item becomes a separator, which the TypeOf checks below skip.
             .DropDownItems.Add("-")
             ' This item's text is translated, so the click handler matches it through
@@ -305,16 +305,16 @@ l:
                 Dim tsm As ToolStripMenuItem = DirectCast(tmp, ToolStripMenuItem)
                 ' The empty branches exist only to reach the code after the If. Any item that does
                 ' not match the current language code continues the loop.
-                If My.Settings.lang = "de" AndAlso tsm.Text = "Deutsch" Then
-                ElseIf My.Settings.lang = "es" AndAlso tsm.Text = "Español" Then
-                ElseIf My.Settings.lang = "en" AndAlso tsm.Text = "English" Then
-                ElseIf My.Settings.lang = "fr" AndAlso tsm.Text = "Français" Then
-                ElseIf My.Settings.lang = "tr" AndAlso tsm.Text = "Türkçe" Then
-                ElseIf My.Settings.lang = "pt_br" AndAlso tsm.Text = "Português (Brasil)" Then
-                ElseIf My.Settings.lang = "sc" AndAlso tsm.Text = "简体中文" Then
-                ElseIf My.Settings.lang = "ja" AndAlso tsm.Text = "日本語" Then
-                ElseIf My.Settings.lang = "ko" AndAlso tsm.Text = "한국어" Then
-                ElseIf My.Settings.lang = "tc" AndAlso tsm.Text = "繁體中文" Then
+                If My.Settings.lang = "de" AndAlso tsm.Text = DE Then
+                ElseIf My.Settings.lang = "es" AndAlso tsm.Text = ES Then
+                ElseIf My.Settings.lang = "en" AndAlso tsm.Text = EN Then
+                ElseIf My.Settings.lang = "fr" AndAlso tsm.Text = FR Then
+                ElseIf My.Settings.lang = "tr" AndAlso tsm.Text = TR Then
+                ElseIf My.Settings.lang = "pt_br" AndAlso tsm.Text = PT_BR Then
+                ElseIf My.Settings.lang = "sc" AndAlso tsm.Text = SC Then
+                ElseIf My.Settings.lang = "ja" AndAlso tsm.Text = JA Then
+                ElseIf My.Settings.lang = "ko" AndAlso tsm.Text = KO Then
+                ElseIf My.Settings.lang = "tc" AndAlso tsm.Text = TC Then
                 Else
                     Continue For
                 End If
@@ -329,7 +329,7 @@ l:
             For Each tmp As Object In tsddbLang.DropDownItems
                 If TypeOf tmp Is ToolStripMenuItem Then
                     Dim tsm As ToolStripMenuItem = DirectCast(tmp, ToolStripMenuItem)
-                    If tsm.Text = "English" Then
+                    If tsm.Text = EN Then
                         tsm.Checked = True
                         Exit For
                     End If
@@ -351,27 +351,27 @@ l:
         ' Clicking the current language or the translation item saves without reloading.
         Dim oldLang As String = My.Settings.lang
         Select Case e.ClickedItem.Text
-            Case "Deutsch" : My.Settings.lang = "de"
-            Case "Español" : My.Settings.lang = "es"
-            Case "English" : My.Settings.lang = "en"
-            Case "Français" : My.Settings.lang = "fr"
-            Case "Türkçe" : My.Settings.lang = "tr"
-            Case "Português (Brasil)" : My.Settings.lang = "pt_br"
-            Case "简体中文" : My.Settings.lang = "sc"
-            Case "繁體中文" : My.Settings.lang = "tc"
-            Case "日本語" : My.Settings.lang = "ja"
-            Case "한국어" : My.Settings.lang = "ko"
+            Case DE : My.Settings.lang = "de"
+            Case ES : My.Settings.lang = "es"
+            Case EN : My.Settings.lang = "en"
+            Case FR : My.Settings.lang = "fr"
+            Case TR : My.Settings.lang = "tr"
+            Case PT_BR : My.Settings.lang = "pt_br"
+            Case SC : My.Settings.lang = "sc"
+            Case TC : My.Settings.lang = "tc"
+            Case JA : My.Settings.lang = "ja"
+            Case KO : My.Settings.lang = "ko"
             Case Nosa("free_key")
                 Shell("explorer ""http://www.vendor.example/translate.htm""", AppWinStyle.NormalFocus)
         End Select
         My.Settings.Save()
         If oldLang <> My.Settings.lang Then
             ' A message with no template file yet keeps the unsaved caption, in the new language.
-            Dim unsaved As Boolean = Me.Text = "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t")
+            Dim unsaved As Boolean = Me.Text = EFN & " - " & Nosa("unsaved_t")
             ' The code maps to a file name, for example "ja" loads startPath\langs\ja.xml.
             xdL.Load(startPath & "\langs\" & My.Settings.lang & ".xml")
             xeL = xdL("LANG_TEXT")
-            If unsaved Then Me.Text = "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t")
+            If unsaved Then Me.Text = EFN & " - " & Nosa("unsaved_t")
             ' LoadLangText rebuilds the language menu, which moves the check mark to the new
             ' language.
             LoadLangText()

@@ -44,7 +44,7 @@ Public Class NonOBOProg
         LoadLangText()
 
         With tlv
-            .Items.Item("template").SubItems(2).Text = Main.Text.Replace("Auto Mail Sender™ Standard Edition - ", "")
+            .Items.Item("template").SubItems(2).Text = Main.Text.Replace(EFN & " - ", "")
 
             ' Tag keeps the start time as a date, which the spent time and the log read later.
             .Items.Item("begin").Tag = Now
@@ -204,7 +204,7 @@ Public Class NonOBOProg
 
         Dim log As New Dictionary(Of String, String)
         With log
-            .Add("Template", Main.Text.Replace("Auto Mail Sender™ Standard Edition - ", ""))
+            .Add("Template", Main.Text.Replace(EFN & " - ", ""))
             .Add("OBO", "N")
             .Add("Method", "M")
             .Add("Plan", "-")

@@ -495,10 +495,8 @@ repeat2:
                 If CheckSettings() = True Then SaveSettings()
 
             Case "bRestore"
-                ' OkCancel (1) Or AbortRetryIgnore (2) gives 3, which is YesNoCancel. That is why
-                ' the answer is compared with Yes.
-                If MsgBox(Nosa("restore_p"), MsgBoxStyle.OkCancel Or _
-                MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question) <> _
+                If MsgBox(Nosa("restore_p"), MsgBoxStyle.YesNoCancel Or _
+                MsgBoxStyle.Question) <> _
                 MsgBoxResult.Yes Then _
                 Exit Sub
 

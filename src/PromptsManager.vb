@@ -74,7 +74,7 @@ Public Class PromptsManager
                     MsgBox(SelfService.Nosa("rec_del"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
-                If MsgBox(SelfService.Nosa("del_rec_p"), MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+                If MsgBox(SelfService.Nosa("del_rec_p"), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                     Dim rs As String = String.Empty
                     Dim sr As New StreamReader(promptFile, Encoding.UTF8)
                     rs = sr.ReadToEnd

@@ -212,7 +212,7 @@ Public Class Schedule
                 lvi.SubItems(1).Tag = tag
                 lvi.SubItems.Add(resend)
                 '================================== 设置值 ==================================
-                If Main.Text <> "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t") Then
+                If Main.Text <> EFN & " - " & Nosa("unsaved_t") Then
                     SaveTemplate(False)
                 Else
                     templateChanged = True

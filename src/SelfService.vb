@@ -596,7 +596,7 @@ BackToNormal:
         Try
             latestver = wClient.DownloadString("http://www.vendor-site.example/latestver.txt")
             If latestver.Length > 2 AndAlso latestver.Length < 10 Then
-                If latestver <> "11.0" Then
+                If latestver <> MAIN_VER Then
                     If MsgBox(Nosa("new_ver_found"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
                         Shell("explorer ""http://www.vendor-site.example/help/overview/what-new.htm""", AppWinStyle.NormalFocus)
                         Shell("explorer http://www.vendor-site.example/setup.zip", AppWinStyle.NormalFocus)
