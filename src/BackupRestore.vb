@@ -61,9 +61,9 @@ Public Class BackupRestore
             Exit Sub
 
         ElseIf mode = "B" Then
-            Dim fldr As New FileSystemObject
+            Dim fso As New FileSystemObject
             ' Only backup writes to the folder, so only backup checks for a CD drive.
-            If fldr.GetFolder(dlg.SelectedPath).Drive.DriveType = DriveTypeConst.CDRom Then
+            If fso.GetFolder(dlg.SelectedPath).Drive.DriveType = DriveTypeConst.CDRom Then
                 MsgBox(Nosa("cd"), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If

@@ -526,13 +526,13 @@ Module DataService
 
                 .tlvSche.Items.Clear()
                 If xe("Schedule").InnerText.Trim.Length < 3 Then Exit Try
-                Dim aryO() As String = xe("Schedule").InnerText.Trim.Split("|")
+                Dim schedules() As String = xe("Schedule").InnerText.Trim.Split("|")
                 Dim head As String = String.Empty
                 Dim body As String = String.Empty
                 Dim tail As String = String.Empty
                 Dim type As String = String.Empty
                 Dim des As String = String.Empty
-                For Each s As String In aryO
+                For Each s As String In schedules
                     tail = String.Empty
                     head = s.Split(" ")(0)
                     s = s.Substring(head.Length + 1)
@@ -1643,15 +1643,15 @@ Finish:
             value = TFile.ReadIni(path & "options.dll", "Other", "Format")
             My.Settings.defMailType = IIf(value = "Rich", "R", "P").ToString
             value = TFile.ReadIni(path & "options.dll", "Other", "Del Folder")
-            My.Settings.emptyFolder = IIf(value = "True", True, False)
+            My.Settings.emptyFolder = value = "True"
 
             value = TFile.ReadIni(path & "options.dll", "Proxy Server", "Use")
-            My.Settings.useProxy = IIf(value = "True", True, False)
+            My.Settings.useProxy = value = "True"
             value = TFile.ReadIni(path & "options.dll", "Proxy Server", "Default")
             If value.Trim.Length > 0 Then My.Settings.defProxy = Split(value, vbTab)(1) & vbTab & Split(value, vbTab)(2) & vbTab & Split(value, vbTab)(4)
 
             value = TFile.ReadIni(path & "options.dll", "Signature", "AutoAdd")
-            My.Settings.addSign = IIf(value = "True", True, False)
+            My.Settings.addSign = value = "True"
             value = TFile.ReadIni(path & "options.dll", "Signature", "Default")
             If value.Trim.Length > 0 Then My.Settings.defSign = value
 

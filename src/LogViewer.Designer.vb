@@ -156,7 +156,7 @@ Partial Class LogViewer
         '
         Me.cmsD.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
         Me.cmsD.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiCopyFailure})
-        Me.cmsD.Name = "cms"
+        Me.cmsD.Name = "cmsD"
         Me.cmsD.Size = New System.Drawing.Size(211, 26)
         '
         'tsmiCopyFailure

@@ -216,31 +216,31 @@ Public Class LogViewer
         Me.lDetail.Width = Me.pc.Left - 9 + 1
         Me.tlvD.Location = New Point(9, Me.pc.Top)
         Me.tlvD.Size = New Size(Me.lDetail.Width, Me.pc.Height)
-        Dim dTemp As Integer = 0
-        Me.tlvD.Columns.Item(0).Width = 250 : dTemp += Me.tlvD.Columns.Item(0).Width
-        Me.tlvD.Columns.Item(1).Width = 200 : dTemp += Me.tlvD.Columns.Item(1).Width
-        Me.tlvD.Columns.Item(2).Width = 80 : dTemp += Me.tlvD.Columns.Item(2).Width
+        Dim fixedWidth As Integer = 0
+        Me.tlvD.Columns.Item(0).Width = 250 : fixedWidth += Me.tlvD.Columns.Item(0).Width
+        Me.tlvD.Columns.Item(1).Width = 200 : fixedWidth += Me.tlvD.Columns.Item(1).Width
+        Me.tlvD.Columns.Item(2).Width = 80 : fixedWidth += Me.tlvD.Columns.Item(2).Width
         ' The fixed columns take 250 + 200 + 80 = 530. At a width of 900, the reason column gets
         ' 900 - 30 - 530 = 340.
-        Me.tlvD.Columns.Item(3).Width = Me.tlvD.Width - 30 - dTemp
+        Me.tlvD.Columns.Item(3).Width = Me.tlvD.Width - 30 - fixedWidth
         Me.lSum.Location = New Point(9, Me.pFC.Top + Me.pFC.Height - 1)
         Me.lSum.Width = Me.pFC.Width
         Me.tlvS.Location = New Point(9, Me.lSum.Top + Me.lSum.Height - 1)
         Me.tlvS.Width = Me.pFC.Width
         Me.tlvS.Height = Me.lDetail.Top - Me.tlvS.Top + 1
-        dTemp = 0
+        fixedWidth = 0
         ' Each column's Tag holds its fixed width as text. Column 0 takes whatever width remains.
-        Me.tlvS.Columns.Item(1).Width = CInt(Me.tlvS.Columns.Item(1).Tag) : dTemp += Me.tlvS.Columns.Item(1).Width
-        Me.tlvS.Columns.Item(2).Width = CInt(Me.tlvS.Columns.Item(2).Tag) : dTemp += Me.tlvS.Columns.Item(2).Width
-        Me.tlvS.Columns.Item(3).Width = CInt(Me.tlvS.Columns.Item(3).Tag) : dTemp += Me.tlvS.Columns.Item(3).Width
-        Me.tlvS.Columns.Item(4).Width = CInt(Me.tlvS.Columns.Item(4).Tag) : dTemp += Me.tlvS.Columns.Item(4).Width
-        Me.tlvS.Columns.Item(5).Width = CInt(Me.tlvS.Columns.Item(5).Tag) : dTemp += Me.tlvS.Columns.Item(5).Width
-        Me.tlvS.Columns.Item(6).Width = CInt(Me.tlvS.Columns.Item(6).Tag) : dTemp += Me.tlvS.Columns.Item(6).Width
-        Me.tlvS.Columns.Item(7).Width = CInt(Me.tlvS.Columns.Item(7).Tag) : dTemp += Me.tlvS.Columns.Item(7).Width
-        Me.tlvS.Columns.Item(8).Width = CInt(Me.tlvS.Columns.Item(8).Tag) : dTemp += Me.tlvS.Columns.Item(8).Width
-        Me.tlvS.Columns.Item(9).Width = CInt(Me.tlvS.Columns.Item(9).Tag) : dTemp += Me.tlvS.Columns.Item(9).Width
-        Me.tlvS.Columns.Item(10).Width = CInt(Me.tlvS.Columns.Item(10).Tag) : dTemp += Me.tlvS.Columns.Item(10).Width
-        Me.tlvS.Columns.Item(0).Width = Me.tlvS.Width - 30 - dTemp
+        Me.tlvS.Columns.Item(1).Width = CInt(Me.tlvS.Columns.Item(1).Tag) : fixedWidth += Me.tlvS.Columns.Item(1).Width
+        Me.tlvS.Columns.Item(2).Width = CInt(Me.tlvS.Columns.Item(2).Tag) : fixedWidth += Me.tlvS.Columns.Item(2).Width
+        Me.tlvS.Columns.Item(3).Width = CInt(Me.tlvS.Columns.Item(3).Tag) : fixedWidth += Me.tlvS.Columns.Item(3).Width
+        Me.tlvS.Columns.Item(4).Width = CInt(Me.tlvS.Columns.Item(4).Tag) : fixedWidth += Me.tlvS.Columns.Item(4).Width
+        Me.tlvS.Columns.Item(5).Width = CInt(Me.tlvS.Columns.Item(5).Tag) : fixedWidth += Me.tlvS.Columns.Item(5).Width
+        Me.tlvS.Columns.Item(6).Width = CInt(Me.tlvS.Columns.Item(6).Tag) : fixedWidth += Me.tlvS.Columns.Item(6).Width
+        Me.tlvS.Columns.Item(7).Width = CInt(Me.tlvS.Columns.Item(7).Tag) : fixedWidth += Me.tlvS.Columns.Item(7).Width
+        Me.tlvS.Columns.Item(8).Width = CInt(Me.tlvS.Columns.Item(8).Tag) : fixedWidth += Me.tlvS.Columns.Item(8).Width
+        Me.tlvS.Columns.Item(9).Width = CInt(Me.tlvS.Columns.Item(9).Tag) : fixedWidth += Me.tlvS.Columns.Item(9).Width
+        Me.tlvS.Columns.Item(10).Width = CInt(Me.tlvS.Columns.Item(10).Tag) : fixedWidth += Me.tlvS.Columns.Item(10).Width
+        Me.tlvS.Columns.Item(0).Width = Me.tlvS.Width - 30 - fixedWidth
     End Sub
 
     Private Sub FilterChanged(ByVal sender As Object, ByVal e As System.EventArgs) _

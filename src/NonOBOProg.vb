@@ -70,7 +70,7 @@ Public Class NonOBOProg
 
     End Sub
 
-#Region " Constructor & Destroyer "
+#Region " Constructor "
 
 
     ''' <summary>

@@ -1003,7 +1003,7 @@ Partial Class Options
         '
         Me.cmsSA.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
         Me.cmsSA.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiN, Me.tsmiG, Me.tsmiH})
-        Me.cmsSA.Name = "cms"
+        Me.cmsSA.Name = "cmsSA"
         Me.cmsSA.Size = New System.Drawing.Size(173, 70)
         '
         'tsmiN

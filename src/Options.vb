@@ -768,7 +768,7 @@ exit_sub:
         Return True
     End Function
 
-    Private Sub tbCC_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub tbGetCopy_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles tbGetCopy.GotFocus
 
         If Not startPath Like "*Debug" Then On Error Resume Next
@@ -855,7 +855,7 @@ exit_sub:
 
                             If TypeOf c Is Button Then
                                 With c
-                                    If .AccessibleName IsNot Nothing AndAlso .AccessibleName.ToString.Length > 0 Then tt.SetToolTip(c, Nosa(.AccessibleName.ToString))
+                                    If .AccessibleName IsNot Nothing AndAlso .AccessibleName.Length > 0 Then tt.SetToolTip(c, Nosa(.AccessibleName))
                                 End With
                             End If
 

@@ -24,7 +24,7 @@ Partial Class RecFileExamples
     Private Sub InitializeComponent()
         Me.bContinue = New System.Windows.Forms.Button()
         Me.bExample = New System.Windows.Forms.Button()
-        Me.cbImport = New System.Windows.Forms.CheckBox()
+        Me.cbNotShow = New System.Windows.Forms.CheckBox()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.bCancel = New System.Windows.Forms.Button()
@@ -52,16 +52,16 @@ Partial Class RecFileExamples
         Me.bExample.TabIndex = 1
         Me.bExample.Text = "&Examples"
         '
-        'cbImport
+        'cbNotShow
         '
-        Me.cbImport.AccessibleDescription = "not_show"
-        Me.cbImport.AutoSize = True
-        Me.cbImport.Location = New System.Drawing.Point(9, 571)
-        Me.cbImport.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
-        Me.cbImport.Name = "cbImport"
-        Me.cbImport.Size = New System.Drawing.Size(176, 19)
-        Me.cbImport.TabIndex = 0
-        Me.cbImport.Text = "&Do not prompt in the future."
+        Me.cbNotShow.AccessibleDescription = "not_show"
+        Me.cbNotShow.AutoSize = True
+        Me.cbNotShow.Location = New System.Drawing.Point(9, 571)
+        Me.cbNotShow.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.cbNotShow.Name = "cbNotShow"
+        Me.cbNotShow.Size = New System.Drawing.Size(176, 19)
+        Me.cbNotShow.TabIndex = 0
+        Me.cbNotShow.Text = "&Do not prompt in the future."
         '
         'PictureBox1
         '
@@ -110,7 +110,7 @@ Partial Class RecFileExamples
         Me.Controls.Add(Me.bCancel)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.PictureBox1)
-        Me.Controls.Add(Me.cbImport)
+        Me.Controls.Add(Me.cbNotShow)
         Me.Controls.Add(Me.bExample)
         Me.Controls.Add(Me.bContinue)
         Me.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
@@ -130,7 +130,7 @@ Partial Class RecFileExamples
     End Sub
     Friend WithEvents bContinue As System.Windows.Forms.Button
     Friend WithEvents bExample As System.Windows.Forms.Button
-    Friend WithEvents cbImport As System.Windows.Forms.CheckBox
+    Friend WithEvents cbNotShow As System.Windows.Forms.CheckBox
     Friend WithEvents PictureBox1 As PictureBox
     Friend WithEvents Label1 As Label
     Friend WithEvents bCancel As Button

@@ -8,18 +8,18 @@ Public Class RecFileExamples
         Shell("explorer """ & startPath & "\examples""", AppWinStyle.NormalFocus)
     End Sub
 
-    Private Sub cbImport_CheckedChanged(sender As Object, e As EventArgs) Handles cbImport.CheckedChanged
+    Private Sub cbImport_CheckedChanged(sender As Object, e As EventArgs) Handles cbNotShow.CheckedChanged
         If Not startPath Like "*Debug" Then On Error Resume Next
         ' The setting is stored inverted and saved on every toggle, so ticking the box turns the
         ' prompt off right away, even if the user then cancels.
-        My.Settings.showExample = Not cbImport.Checked
+        My.Settings.showExample = Not cbNotShow.Checked
         My.Settings.Save()
     End Sub
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not startPath Like "*Debug" Then On Error Resume Next
         LoadLangText()
-        cbImport.Checked = False
+        cbNotShow.Checked = False
     End Sub
 
     Private Sub bContinue_Click(sender As Object, e As EventArgs) Handles bContinue.Click

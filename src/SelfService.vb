@@ -63,26 +63,26 @@ Module SelfService
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Dim proxyNode As XmlNode = DataService.QueryProxy(server, port, user)
         If proxyNode Is Nothing Then Return False
-        Dim TestSMTP As TSSFL.Net.Mail.SMTP = New TSSFL.Net.Mail.SMTP
+        Dim smtp As TSSFL.Net.Mail.SMTP = New TSSFL.Net.Mail.SMTP
         Dim success As Boolean = False
-        TestSMTP.Protocol = TSSFL.Net.Mail.SecureProtocol.None
-        TestSMTP.ProxyHost = server
-        TestSMTP.ProxyPort = CInt(port)
-        TestSMTP.ProxyProtocol = IIf(proxyNode.Attributes("protocol").Value = "s5", Starksoft.Net.Proxy.ProxyType.Socks5, Starksoft.Net.Proxy.ProxyType.Http)
+        smtp.Protocol = TSSFL.Net.Mail.SecureProtocol.None
+        smtp.ProxyHost = server
+        smtp.ProxyPort = CInt(port)
+        smtp.ProxyProtocol = IIf(proxyNode.Attributes("protocol").Value = "s5", Starksoft.Net.Proxy.ProxyType.Socks5, Starksoft.Net.Proxy.ProxyType.Http)
         If proxyNode.Attributes("auth").Value = "Y" Then
-            TestSMTP.ProxyUser = proxyNode.Attributes("user").Value
-            TestSMTP.ProxyPasswd = Encoding.UTF8.GetString(FromBase64String(proxyNode.Attributes("passwd").Value))
+            smtp.ProxyUser = proxyNode.Attributes("user").Value
+            smtp.ProxyPasswd = Encoding.UTF8.GetString(FromBase64String(proxyNode.Attributes("passwd").Value))
         End If
-        If TestSMTP.Connect("www.vendor-site.example", 80) = True Then
+        If smtp.Connect("www.vendor-site.example", 80) = True Then
             success = True
         End If
-        TestSMTP.Disconnect()
-        TestSMTP = Nothing
+        smtp.Disconnect()
+        smtp = Nothing
         Return success
     End Function
 #End Region
 
-#Region "Default SelfService Values"
+#Region "Default Settings Values"
     ' Init config values.
     Public Sub InitSettings()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
@@ -107,7 +107,7 @@ Module SelfService
     End Sub
 #End Region
 
-#Region "Call GetValue() to obtain specified TM infos"
+#Region "Recipients File"
     ''' <summary>
     ''' Returns path to selected recipients data file.
     ''' </summary>
@@ -652,7 +652,7 @@ BackToNormal:
         On Error Resume Next
         Dim str As String = String.Empty
         If FileIO.FileSystem.FileExists(fn) = False Then Return Nosa("file_no_exist") & vbCrLf & fn
-        Dim usedRanged As Integer
+        Dim colCount As Integer
         Dim arraySheet As Object(,)
         Dim row As Integer
         Dim c As Integer
@@ -673,10 +673,10 @@ BackToNormal:
                     c = wb.Worksheets.Count
                     For i = 1 To c
                         ws = wb.Worksheets(i)
-                        usedRanged = CInt(ws.UsedRange.Columns.Count)
-                        If usedRanged > 2 OrElse 1 > usedRanged Then Continue For
+                        colCount = CInt(ws.UsedRange.Columns.Count)
+                        If colCount > 2 OrElse 1 > colCount Then Continue For
                         row = CInt(ws.UsedRange.Rows.Count)
-                        If usedRanged = 1 Then
+                        If colCount = 1 Then
                             arraySheet = CType(ws.Range("A1:A" & row.ToString()).Value(), Object(,))
                             If arraySheet Is Nothing = False Then
                                 If arraySheet(1, 1) IsNot Nothing Then
@@ -696,7 +696,7 @@ BackToNormal:
                                                 Dim macTmp As MailAddress = New MailAddress(address)
                                                 If Not mac.Contains(macTmp) Then mac.Add(macTmp)
                                             Else
-                                                If Not pass Then str = "'" & address & "' is an invalid eMail address in " & fn & " at line " & CStr(row) & "." : GoTo CloseACC
+                                                If Not pass Then str = "'" & address & "' is an invalid eMail address in " & fn & " at line " & CStr(row) & "." : GoTo CloseExcel
                                             End If
                                         End If
                                     End If
@@ -740,7 +740,7 @@ BackToNormal:
                                                 End If
                                                 If Not mac.Contains(macTmp) Then mac.Add(macTmp)
                                             Else
-                                                If Not pass Then str = Nosa("found_invalid") & vbCrLf & fn & ":" & address : GoTo CloseACC
+                                                If Not pass Then str = Nosa("found_invalid") & vbCrLf & fn & ":" & address : GoTo CloseExcel
                                             End If
                                         End If
                                     End If
@@ -749,7 +749,7 @@ BackToNormal:
                         End If
                     Next
                 End If
-CloseACC:
+CloseExcel:
                 wb.Close()
                 excel.Quit()
             End If
@@ -938,16 +938,16 @@ NextLine:
     ''' </summary>
     Public Function AskSave() As Boolean
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Dim discard As Boolean = False
-        Dim saved As MsgBoxResult
-        If templateChanged = False Then Return discard
-        If CheckTemplate() = False Then Return discard
-        saved = MsgBox(Nosa("save_temp_p"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
-        If saved = MsgBoxResult.Yes Then
-            If DataService.SaveTemplate(False) = False Then discard = True
-        ElseIf saved = MsgBoxResult.Cancel Then : discard = True
+        Dim cancelled As Boolean = False
+        Dim answer As MsgBoxResult
+        If templateChanged = False Then Return cancelled
+        If CheckTemplate() = False Then Return cancelled
+        answer = MsgBox(Nosa("save_temp_p"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
+        If answer = MsgBoxResult.Yes Then
+            If DataService.SaveTemplate(False) = False Then cancelled = True
+        ElseIf answer = MsgBoxResult.Cancel Then : cancelled = True
         End If
-        Return discard
+        Return cancelled
     End Function
 
     ''' <summary>
@@ -1080,7 +1080,7 @@ NextLine:
     End Sub
 
     ''' <summary>
-    ''' Loads configuration settings for former SelfService version.
+    ''' Loads configuration settings for former program version.
     ''' </summary>
     Public Sub UpgradeSettings()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
@@ -1110,7 +1110,7 @@ NextLine:
     End Function
 
     ''' <summary>
-    ''' Get content by entry from nosa.xml resources and if failed based on current language and returned
+    ''' Get content by entry from the language file and if failed based on current language and returned
     ''' translated string based on default language.
     ''' </summary>
     ''' <param name="entry">Passes entry used to get content.</param>
