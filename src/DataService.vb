@@ -1147,7 +1147,7 @@ Finish:
                 End If
             End If
             xd.Save(dataFile)
-            ' The filled macros now show in Insert > Macro > My information.
+            ' The filled macros show in Insert > Macro > My information.
             LoadMacrosMenu("Main")
         Catch ex As Exception
             MsgBox(Nosa("inter_err") & ex.Message & vbNewLine & _

@@ -154,7 +154,7 @@ Partial Public Class Main
 
     Private Sub CreateTemplate()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        'R2P means prompt before you really complete your work
+        'R2P: prompt before a rich-to-plain switch drops the formatting
         _R2PPrompt = False
         Me.Text = EFN & " - " & SelfService.Nosa("unsaved_t")
 

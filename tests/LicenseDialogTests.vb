@@ -1,4 +1,4 @@
-Public Class LicenseTests
+Public Class LicenseDialogTests
     ''' <summary>Opens License > View/upgrade license and does what act says in it, then closes it.</summary>
     Private Sub InLicense(ByVal act As Action(Of ViewUpgradeLicense))
         Program.Start()

@@ -1,4 +1,4 @@
-Public Class LicenceTests
+Public Class StartupKeyTests
     <Fact>
     Public Sub AKeySavedBeforeStartUpIsRefusedAndTheProgramRunsAsTheFreeVersion()
         Program.Start()
