@@ -1091,6 +1091,7 @@ Module DataService
                     xd.Save(tPath & vt & ".amsse")
 
                     If .tlvTemps.FindItemWithText(vt, False, 0, False) Is Nothing Then
+                        .tlvTemps.SelectedItems.Clear()
                         .tlvTemps.Items.Add(vt).Selected = True
                     End If
 

@@ -208,8 +208,9 @@ Partial Public Class Main
                             MsgBox(Nosa("inter_err") & ex.Message, MsgBoxStyle.Exclamation) : Exit Sub
                         End Try
                         ' The old item is replaced by a new one carrying the new name, which is
-                        ' then selected.
+                        ' then the only one selected.
                         .Items.Remove(.SelectedItems(0))
+                        .SelectedItems.Clear()
                         .Items.Add(newname).Selected = True
                     End If
                 End With

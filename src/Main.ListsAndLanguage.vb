@@ -151,8 +151,9 @@ l:
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Dim lv As ListViewItem = tlvTemps.FindItemWithText(tlvQueue.SelectedItems(0).Text, False, 0, False)
         If Not lv Is Nothing Then
-            ' Selecting the matching template raises tlvTemps_SelectedIndexChanged, which saves
-            ' pending edits and loads it.
+            ' Selecting the matching template alone raises tlvTemps_SelectedIndexChanged, which
+            ' saves pending edits and loads it.
+            tlvTemps.SelectedItems.Clear()
             lv.Selected = True
             tlvTemps.TopItem = lv
         End If

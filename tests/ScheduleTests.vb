@@ -90,7 +90,18 @@ Public Class ScheduleTests
         UI.Run(Sub()
                    With My.Forms.Main
                        Assert.Equal({"News", "Old", "Weekly report"}, .tlvQueue.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(x) x))
+                       ' A queue row opens its template, also when the open one is listed before it.
+                       For Each name As String In {"News", "Weekly report"}
+                           .tbSubject.Text = name & " subject"
+                           UI.Reply(name)
+                           TemplatesTests.Click(.tsmiSaveAs)
+                       Next
+                       .tlvQueue.FindItemWithText("News").Selected = True
+                       Assert.Equal("News subject", .tbSubject.Text)
+                       .tlvQueue.FindItemWithText("News").Selected = False
                        .tlvQueue.FindItemWithText("Weekly report").Selected = True
+                       Assert.EndsWith(" - Weekly report", .Text)
+                       Assert.Equal("Weekly report subject", .tbSubject.Text)
                        UI.Reply(MsgBoxResult.Yes)
                        UI.Invoke(My.Forms.Main, "Buttons_Click", .bDelQ, EventArgs.Empty)
                        Assert.Equal(lines(0) & vbCrLf & lines(2) & vbCrLf, File.ReadAllText(queueFile))

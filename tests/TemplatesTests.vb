@@ -50,27 +50,36 @@ Public Class TemplatesTests
                        UI.Reply()
                        Click(.tsbNew)
                        Assert.Equal("", .tbSubject.Text)
-                       .tbSubject.Text = "Autumn news"
-                       UI.Reply("Autumn")
+                       .tbSubject.Text = "Winter news"
+                       UI.Reply("Winter")
                        Click(.tsmiSaveAs)
-                       Assert.Equal({"Autumn", "Spring"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                       Assert.Equal({"Spring", "Winter"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+
+                       ' Rename renames the template just saved, listed after the one open before.
+                       UI.Reply("Autumn")
+                       Click(.bRename)
+                       Assert.Null(Saved("Winter"))
+                       Assert.Contains("<Subject>Winter news</Subject>", Saved("Autumn"))
+                       Assert.EndsWith(" - Autumn", .Text)
 
                        ' Leaving an edited template saves it.
-                       .tbBody.Text = "Leaves fall."
+                       .tbBody.Text = "Snow falls."
                        .tlvTemps.Items(0).Selected = False
                        .tlvTemps.Items(1).Selected = True
-                       Assert.Contains("<Content>Leaves fall.</Content>", Saved("Autumn"))
+                       Assert.Contains("<Content>Snow falls.</Content>", Saved("Autumn"))
                        Assert.Equal("Spring is here.", .tbBody.Text)
 
+                       ' With two rows selected (Ctrl+click), Rename renames the first, which then is
+                       ' the only one selected and open.
+                       .tlvTemps.Items(0).Selected = True
                        UI.Reply("Summer")
                        Click(.bRename)
-                       Assert.Null(Saved("Spring"))
-                       Assert.Contains("<Subject>Spring news</Subject>", Saved("Summer"))
+                       Assert.EndsWith(" - Summer", .Text)
 
                        UI.Reply(MsgBoxResult.Yes)
                        Click(.bRemove)
                        Assert.Null(Saved("Summer"))
-                       Assert.Equal({"Autumn"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                       Assert.Equal({"Spring"}, .tlvTemps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
 
                        UI.Reply()
                        Click(.tsbNew)
